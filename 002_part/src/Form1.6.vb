@@ -1,0 +1,329 @@
+Imports System.Management
+Imports System.security
+Imports System.Threading
+Imports System.text
+Imports System.ServiceProcess
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Dim sw As Integer
+
+    Sub 新建文件(ByVal source As Object, ByVale As System.IO.FileSystemEventArgs)
+        Try
+            Dim plfc As Integer = 0
+            Dim tjdz As String = ByVale.FullPath.ToString
+            Dim btfc, zj As String
+            btfc = ""
+            zj = ""
+            For i As Integer = 0 To ListBox_信任文件.Items.Count - 1
+                zj = zj & (ListBox_信任文件.Items(i) & "|")
+            Next
+            Dim qq As Object = zj
+            ' Trusted paths skip the signature scan but still go through the path filters.
+            If ListBox_信任文件.Items.Contains(tjdz) = False Then
+                Try
+                    Dim kzm, wjnr As String
+                    kzm = ""
+                    wjnr = ""
+                    kzm = System.IO.Path.GetExtension(tjdz)
+                    Dim kk As String = ""
+                    Dim fck() As String
+                    fck = 木马监控后缀.Split("|")
+                    For itl As Integer = 0 To fck.Length - 1
+                        ' A blank entry is skipped because Contains("") is always true. A trailing
+                        ' "|" in 木马监控后缀 yields one. The extension is matched by substring, so an
+                        ' entry of "asp" also matches ".aspx".
+                        Dim c = kzm.ToLower.Contains(fck(itl).ToLower.ToString) And fck(itl).ToString <> "" And ListBox过虑后缀.Items.ToString.ToLower.Contains(kzm.ToLower) = False
+                        If c Then
+                            kk = "ok"
+                            Exit For
+                        End If
+                    Next
+                    If kk = "ok" Then
+                        Dim cls1 As Integer = 0
+                        ' Waits up to about 61 seconds (1 s sleeps) for the writer to release the
+                        ' file. It then reads anyway, and a failed read falls into the Catch
+                        ' below. This handler stays blocked while it waits.
+                        Do While EncodingDetection.SystemHelpers.IsFileLocked(tjdz)
+                            System.Threading.Thread.Sleep(1000)
+                            cls1 = cls1 + 1
+                            If cls1 > 60 Then
+                                Exit Do
+                            End If
+                        Loop
+                        Dim zw As System.Text.Encoding
+                        zw = EncodingDetection.SystemHelpers.DetectFileEncoding(tjdz)
+                        If zw Is Nothing Then
+                            ' If no encoding is detected, fall back to the system ANSI code page
+                            ' so the read still runs.
+                            zw = System.Text.Encoding.Default
+                        End If
+                        wjnr = My.Computer.FileSystem.ReadAllText(tjdz, zw) '注意编码格式
+                        ' A non-empty result means the text contains one of the signatures in 特征码.
+                        If EncodingDetection.SystemHelpers.FindFirstMatchingKeyword(wjnr, 特征码).ToString <> "" Then
+                            NotifyIcon1.BalloonTipIcon = ToolTipIcon.Error
+                            NotifyIcon1.BalloonTipTitle = "ASP木马"
+                            NotifyIcon1.BalloonTipText = "检测到文件:" + tjdz
+                            NotifyIcon1.ShowBalloonTip(1000)
+                            btfc = "检测到ASP木马#drop"
+                            添加("(asp木马)", tjdz, btfc)
+                            Timer1.Enabled = True
+                            sw = 1
+                            If CheckBox改名保护.Checked = True Then
+                                ' The suffix joins the year, hour, minute, second and millisecond
+                                ' without padding. The month and day are not part of it.
+                                System.IO.File.Move(tjdz, tjdz & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护")
+                                ' Keep tjdz on the renamed path for the code that follows.
+                                tjdz = tjdz & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护"
+
+                            End If
+                            ' A mail thread starts only while Timer木马特征 is off. It is switched on
+                            ' straight after, so further detections send no mail until it is
+                            ' disabled again.
+                            If CheckBox木马特征.Checked = True And 收件人.ToString <> "" And Timer木马特征.Enabled = False Then
+                                ' Sending runs on its own thread so this handler does not wait on
+                                ' the mail server.
+                                Dim process As New Threading.Thread(AddressOf 发送邮件)
+                                process.Start()
+                                Timer木马特征.Enabled = True
+                            End If
+                            ' A detected file is logged once here and never reaches the path
+                            ' filters below.
+                            Exit Sub
+                        End If
+                    End If
+                Catch ex As Exception
+                End Try
+            End If
+            ' Entries in 过虑列表no exclude any path that contains them. They are checked before 过虑列表.
+            Dim lb = 过虑列表.Split("|"c)
+            Dim lb_no = 过虑列表no.Split("|"c)
+            If 过虑列表no.ToString <> "" Then
+                For i As Integer = 0 To lb_no.Length - 1
+                    Dim c = ByVale.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
+                    If c = True Then
+                        plfc = 1
+                        Exit Sub
+                    End If
+                Next
+            End If
+
+            If plfc = 1 Then Exit Sub
+
+            ' With 过虑列表 empty, every new file is logged. Otherwise only paths containing one of
+            ' its entries are logged.
+            If 过虑列表.ToString <> "" And plfc = 0 Then
+                For i As Integer = 0 To lb.Length - 1
+                    If lb(i).ToString <> "" Then
+                        If ByVale.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
+                            ' Paths containing these two names are never logged here.
+                            If ByVale.FullPath.Contains("Regedit.exe") = True Or ByVale.FullPath.Contains("D0.exe") = True Then
+                            Else
+                                添加("(剑儿木马)", ByVale.FullPath.ToString, btfc)
+                                Timer1.Enabled = True
+                                sw = 1
+                                Exit Sub
+                            End If
+                        End If
+                    End If
+                Next
+            Else
+                添加("(新建文件)", ByVale.FullPath.ToString, btfc)
+                Timer1.Enabled = True
+                sw = 1
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Handler for changed files. It follows the same scan and filter rules as 新建文件, gated by sw.
+    ''' </summary>
+    Sub 修改文件(ByVal source As Object, ByVale As System.IO.FileSystemEventArgs)
+        Dim tjbh As String = ByVale.FullPath.ToString
+        Try
+            ' Every second Changed event resets sw to 0, and the scan below runs only while sw is
+            ' 0. Any logged create, change or delete sets sw to 1, so the change events right
+            ' after a logged event are skipped.
+            _changeCount = _changeCount + 1
+            If _changeCount > 1 Then
+                _changeCount = 0
+                sw = 0
+            End If
+            Dim plfc As Integer = 0
+            If sw = 0 Then
+
+                Dim btfc As String
+                btfc = ""
+                If ListBox_信任文件.Items.Contains(tjbh) = False Then
+                    Try
+                        Dim kzm, wjnr As String
+                        kzm = ""
+                        wjnr = ""
+                        kzm = System.IO.Path.GetExtension(tjbh)
+                        Dim kk As String = ""
+                        Dim fck() As String
+                        fck = 木马监控后缀.Split("|")
+                        For itl As Integer = 0 To fck.Length - 1
+                            Dim c = kzm.ToLower.Contains(fck(itl).ToLower.ToString) And fck(itl).ToString <> "" And ListBox过虑后缀.Items.ToString.ToLower.Contains(kzm.ToLower) = False
+                            If c Then
+                                kk = "ok"
+                                Exit For
+                            End If
+                        Next
+                        If kk = "ok" Then
+                            Dim cls As Integer = 0
+                            ' Same wait as on creation, but with 2 s sleeps, so up to about 122
+                            ' seconds before reading.
+                            Do While EncodingDetection.SystemHelpers.IsFileLocked(tjbh)
+                                System.Threading.Thread.Sleep(2000)
+                                cls = cls + 1
+                                If cls > 60 Then
+                                    Exit Do
+                                End If
+                            Loop
+                            Dim zw As System.Text.Encoding
+                            zw = EncodingDetection.SystemHelpers.DetectFileEncoding(tjbh)
+                            If zw Is Nothing Then
+                                zw = System.Text.Encoding.Default
+                            End If
+                            wjnr = My.Computer.FileSystem.ReadAllText(tjbh, zw)
+                            If EncodingDetection.SystemHelpers.FindFirstMatchingKeyword(wjnr, 特征码).ToString <> "" Then
+                                NotifyIcon1.BalloonTipIcon = ToolTipIcon.Error
+                                NotifyIcon1.BalloonTipTitle = "ASP木马"
+                                NotifyIcon1.BalloonTipText = "检测到文件:" + tjbh
+                                NotifyIcon1.ShowBalloonTip(2000)
+                                btfc = "检测到ASP木马#drop"
+                                添加("(asp木马)", tjbh, btfc)
+                                Timer1.Enabled = True
+                                sw = 1
+                                If CheckBox改名保护.Checked = True Then
+                                    System.IO.File.Move(tjbh, tjbh & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护")
+                                    tjbh = tjbh & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护"
+
+                                End If
+                                If CheckBox木马特征.Checked = True And 收件人.ToString <> "" And Timer木马特征.Enabled = False Then
+                                    Dim process As New Threading.Thread(AddressOf 发送邮件)
+                                    process.Start()
+                                    Timer木马特征.Enabled = True
+                                End If
+                                Exit Sub
+                            End If
+                        End If
+                    Catch ex As Exception
+                    End Try
+                End If
+                Dim lb = 过虑列表.Split("|"c)
+                Dim lb_no = 过虑列表no.Split("|"c)
+                If 过虑列表no.ToString <> "" Then
+                    For i As Integer = 0 To lb_no.Length - 1
+                        Dim c = ByVale.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
+                        If c = True Then
+                            plfc = 1
+                            Exit Sub
+                        End If
+                    Next
+                End If
+                If plfc = 1 Then Exit Sub
+                If 过虑列表.ToString <> "" Then
+                    For i As Integer = 0 To lb.Length - 1
+
+                        If lb(i).ToString <> "" Then
+                            If ByVale.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
+                                添加("(剑儿木马)", tjbh, btfc)
+                                Timer1.Enabled = True
+                                sw = 1
+                                Exit Sub
+                            End If
+                        End If
+
+                    Next
+                Else
+                    添加("(修改文件)", tjbh, btfc)
+                    Timer1.Enabled = True
+                    sw = 1
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Handler for deleted files. There is no signature scan, only the path filters.
+    ''' </summary>
+    Sub 删除文件(ByVal source As Object, ByVale As System.IO.FileSystemEventArgs)
+        Try
+            Dim lb = 过虑列表.Split("|"c)
+            Dim lb_no = 过虑列表no.Split("|"c)
+            Dim plfc As Integer = 0
+            If 过虑列表no.ToString <> "" Then
+                For i As Integer = 0 To lb_no.Length - 1
+                    Dim c = ByVale.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
+                    If c = True Then
+                        plfc = 1
+                        Exit Sub
+                    End If
+                Next
+            End If
+            If plfc = 1 Then Exit Sub
+            If 过虑列表.ToString <> "" Then
+                For i As Integer = 0 To lb.Length - 1
+                    If lb(i).ToString <> "" Then
+                        If ByVale.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
+                            添加("(删除文件)", ByVale.FullPath.ToString, "")
+                            Timer1.Enabled = True
+                            sw = 1
+                            Exit Sub
+                        End If
+                    End If
+                Next
+            Else
+                添加("(删除文件)", ByVale.FullPath.ToString, "")
+                Timer1.Enabled = True
+                sw = 1
+            End If
+        Catch ex As Exception
+        End Try
+
+    End Sub
+    Private Sub RemoveSelectedWatch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button删除选中.Click
+        Try
+            Dim sddb, psh As String
+            sddb = ListBox监控目录.Text
+            ' Stops every watcher in _pendingFiles whose path equals the selected folder. Members
+            ' are bound at run time.
+            For i As Integer = 0 To _fileCount - 1
+                Dim fd As Object = _pendingFiles(i)
+                If fd.path = sddb Then
+                    fd.停止监控目录()
+                End If
+            Next
+            ' With nothing selected, SelectedIndex is -1 and this throws. The Catch then leaves
+            ' the settings file unchanged.
+            ListBox监控目录.Items.RemoveAt(ListBox监控目录.SelectedIndex)
+            _logFilePath = ""
+            ' Rebuilds the list with a trailing "|", e.g. "C:\a|D:\b|", the form the settings file
+            ' holds.
+            For i As Integer = 0 To (ListBox监控目录.Items.Count - 1)
+                psh = ListBox监控目录.Items(i).ToString
+                _logFilePath = _logFilePath + psh + "|"
+            Next
+
+            ' N is blanked and ML is rewritten with the remaining folders.
+            WriteINI("监控目录", "N", "", IniValue)
+
+            WriteINI("监控目录", "ML", _logFilePath, IniValue)
+            ' An empty list leaves nothing to stop, remove or clear, so only the start button
+            ' stays enabled.
+            If _logFilePath = "" Then
+                Button停止监控.Enabled = False
+                Button开始监控.Enabled = True
+                Button删除选中.Enabled = False
+                Button清空目录.Enabled = False
+            End If
+        Catch ex As Exception
+
+        End Try
+
+
+    End Sub
+End Class
