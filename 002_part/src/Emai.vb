@@ -66,7 +66,7 @@ Public Class Emai
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        If AppState.GetMainForm().注册 = "True" And AppState.GetMainForm().过期 = "False" Then
+        If Form1.注册 = "True" And Form1.过期 = "False" Then
             MsgBox("请先注册后才能使用Email通知功能!")
             Return
         End If
@@ -117,43 +117,43 @@ Public Class Emai
             Dim File As String = Application.StartupPath & "\Docunment\服务器邮箱设置.ini"
 
             WriteINI("发送信息", "收件人", TextBoxmail.Text.Trim, File)
-            AppState.GetMainForm().收件人 = TextBoxmail.Text.Trim
+            Form1.收件人 = TextBoxmail.Text.Trim
             WriteINI("发送信息", "邮件状态", CStr(ComboBox状态.SelectedIndex), File)
-            AppState.GetMainForm().邮件状态 = CStr(ComboBox状态.SelectedIndex)
+            Form1.邮件状态 = CStr(ComboBox状态.SelectedIndex)
             If ComboBox状态.SelectedIndex = 1 Then
-                AppState.GetMainForm().Timer发送邮件.Enabled = True
-                AppState.GetMainForm().Timer发送邮件.Interval = CInt(TextBox每隔.Text.Trim) * 60 * 1000
-                AppState.GetMainForm().邮箱方式.Text = "每隔" & CStr(CInt(TextBox每隔.Text.Trim) * 60 * 1000)
+                Form1.Timer发送邮件.Enabled = True
+                Form1.Timer发送邮件.Interval = CInt(TextBox每隔.Text.Trim) * 60 * 1000
+                Form1.邮箱方式.Text = "每隔" & CStr(CInt(TextBox每隔.Text.Trim) * 60 * 1000)
             Else
-                AppState.GetMainForm().Timer发送邮件.Enabled = False
+                Form1.Timer发送邮件.Enabled = False
             End If
 
             WriteINI("发送信息", "邮件每隔", TextBox每隔.Text.Trim, File)
-            AppState.GetMainForm().邮件每隔 = TextBox每隔.Text.Trim
+            Form1.邮件每隔 = TextBox每隔.Text.Trim
             WriteINI("发送信息", "邮件时", TextBox每天时.Text.Trim, File)
-            AppState.GetMainForm().邮件时 = TextBox每天时.Text.Trim
+            Form1.邮件时 = TextBox每天时.Text.Trim
             WriteINI("发送信息", "邮件分", TextBox每天分.Text.Trim, File)
-            AppState.GetMainForm().邮件分 = TextBox每天分.Text.Trim
+            Form1.邮件分 = TextBox每天分.Text.Trim
             If RadioButton每隔.Checked Then
                 WriteINI("发送信息", "邮件方式", "1", File)
-                AppState.GetMainForm().邮件方式 = "1"
+                Form1.邮件方式 = "1"
             Else
                 WriteINI("发送信息", "邮件方式", "2", File)
-                AppState.GetMainForm().邮件方式 = "2"
+                Form1.邮件方式 = "2"
                 If ComboBox状态.SelectedIndex = 1 Then
-                    AppState.GetMainForm().Timer每天时间.Enabled = True
-                    AppState.GetMainForm().邮箱方式.Text = "每到" + TextBox每天时.Text.Trim + "时" + TextBox每天分.Text.Trim
+                    Form1.Timer每天时间.Enabled = True
+                    Form1.邮箱方式.Text = "每到" + TextBox每天时.Text.Trim + "时" + TextBox每天分.Text.Trim
                 End If
             End If
 
             WriteINI("发送信息", "smtpurl", TextBoxstmp.Text.Trim, File)
-            AppState.GetMainForm().smtpurl = TextBoxstmp.Text.Trim
+            Form1.smtpurl = TextBoxstmp.Text.Trim
             WriteINI("发送信息", "smtpPort", TextBox端口.Text.Trim, File)
-            AppState.GetMainForm().smtpPort = TextBox端口.Text.Trim
+            Form1.smtpPort = TextBox端口.Text.Trim
             WriteINI("发送信息", "mailuser", TextBox登录用户.Text.Trim, File)
-            AppState.GetMainForm().mailuser = TextBox登录用户.Text.Trim
+            Form1.mailuser = TextBox登录用户.Text.Trim
             WriteINI("发送信息", "maipass", TextBox登录密码.Text.Trim, File)
-            AppState.GetMainForm().maipass = TextBox登录密码.Text.Trim
+            Form1.maipass = TextBox登录密码.Text.Trim
             MsgBox("设置成功")
             Me.Close()
         Catch ex As Exception

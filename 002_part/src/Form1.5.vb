@@ -113,7 +113,7 @@ Partial Public Class Form1
 
     Private Sub ResetAlertTimer(ByVal m As Object, ByVal s As System.EventArgs) Handles Timer1.Tick
         Try
-            _alertFlag = 0
+            sw = 0
             Timer1.Enabled = False
         Catch ex As Exception
         End Try
@@ -131,7 +131,7 @@ Partial Public Class Form1
             Next
             If j = 0 Then
                 MsgBox(DecodeString(10058))
-                OnAddFolderClick(Nothing, Nothing)
+                Button添加目录_Click(Nothing, Nothing)
                 Exit Sub
             End If
             Button停止监控.Enabled = True
@@ -230,7 +230,7 @@ Partial Public Class Form1
                         Dim gddg = 0
                         ' Waits up to about two minutes (2 s × 61 tries) for the file to be
                         ' released, then reads it anyway.
-                        While SystemHelpers.IsFileInUse(path)
+                        While SystemHelpers.FileAccess_f(path)
                             Thread.Sleep(2000)
                             gddg = gddg + 1
                             If gddg > 60 Then
@@ -250,9 +250,9 @@ Partial Public Class Form1
                             NotifyIcon1.ShowBalloonTip(2000)
                             jkj = DecodeString(10308)
                             添加(DecodeString(10316), path, jkj)
-                            ' Timer1 clears _alertFlag and disables itself on its next tick.
+                            ' Timer1 clears sw and disables itself on its next tick.
                             Timer1.Enabled = True
-                            _alertFlag = 1
+                            sw = 1
                             If CheckBox改名保护.Checked Then
                                 File.Move(path, path & DecodeString(10324) & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & DecodeString(10336))
                                 path = path & DecodeString(10348) & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & DecodeString(10360)
@@ -294,7 +294,7 @@ Partial Public Class Form1
                         If ByVale.FullPath.ToLower.Contains(dfj(aa).ToString.ToLower) Then
                             添加(DecodeString(10372), ByVale.OldFullPath & DecodeString(10380) & ByVale.FullPath.ToString, jkj)
                             Timer1.Enabled = True
-                            _alertFlag = 1
+                            sw = 1
                             Return
                         End If
                     End If
@@ -302,7 +302,7 @@ Partial Public Class Form1
             Else
                 添加(DecodeString(10390), ByVale.OldFullPath & DecodeString(10398) & ByVale.FullPath.ToString, jkj)
                 Timer1.Enabled = True
-                _alertFlag = 1
+                sw = 1
                 Return
             End If
         Catch ex As Exception

@@ -45,7 +45,7 @@ Partial Public Class Form1
                         ' Waits up to about 61 seconds (1 s sleeps) for the writer to release the
                         ' file. It then reads anyway, and a failed read falls into the Catch
                         ' below. This handler stays blocked while it waits.
-                        Do While EncodingDetection.SystemHelpers.IsFileLocked(tjdz)
+                        Do While EncodingDetection.SystemHelpers.FileAccess_f(tjdz)
                             System.Threading.Thread.Sleep(1000)
                             cls1 = cls1 + 1
                             If cls1 > 60 Then
@@ -175,7 +175,7 @@ Partial Public Class Form1
                             Dim cls As Integer = 0
                             ' Same wait as on creation, but with 2 s sleeps, so up to about 122
                             ' seconds before reading.
-                            Do While EncodingDetection.SystemHelpers.IsFileLocked(tjbh)
+                            Do While EncodingDetection.SystemHelpers.FileAccess_f(tjbh)
                                 System.Threading.Thread.Sleep(2000)
                                 cls = cls + 1
                                 If cls > 60 Then

@@ -293,7 +293,7 @@ Partial Public Class Form1
             Me.ShowInTaskbar = True
             Me.Show()
             Me.WindowState = FormWindowState.Normal
-            AddMonitorDirectory(Nothing, Nothing)
+            Button添加目录_Click(Nothing, Nothing)
         Catch ex As Exception
 
         End Try

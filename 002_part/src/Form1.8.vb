@@ -4,11 +4,6 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    <DllImport("kernel32", EntryPoint:="GlobalMemoryStatus")> _
-    Public Shared Sub GlobalMemoryStatus(ByRef meminfo As MEMORY_INFO)
-    End Sub
-
-
     Public Sub 发送邮件()
         Try
             Dim mail As jmail.Message
@@ -71,7 +66,7 @@ Partial Public Class Form1
         Call RemoveSelectedWatch(Nothing, Nothing)
     End Sub
     Private Sub OnScanRequested(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem5.Click
-        Call OnStopMonitorClick(Nothing, Nothing)
+        Call OnStopMonitorClick2(Nothing, Nothing)
     End Sub
 
     Private Sub StartDailyMailThread(ByVal sender As Object, ByVal e As EventArgs) Handles Timer每天时间.Tick

@@ -273,7 +273,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub OnReservedEventOne(ByVal m As System.Object, ByVal as1 As System.EventArgs)
+    Private Sub OnReservedEventOne(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles Me.Leave
         Try
         Catch ex As Exception
 

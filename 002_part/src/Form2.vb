@@ -41,7 +41,7 @@ Public Class Form2
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
             ' Saving is blocked only when both flags equal "是".
-            If My.Settings.注册 = "是" And My.Settings.过期 = "是" Then
+            If Form1.注册 = "是" And Form1.过期 = "是" Then
                 MsgBox("没有注册无法保存")
                 Exit Sub
             End If
@@ -57,16 +57,16 @@ Public Class Form2
             WriteINI("日志改变", "a", CheckBox_日志改变.Checked, Application.StartupPath & "\log.ini")
             WriteINI("日志特征码", "a", CheckBox_日志特征码.Checked, Application.StartupPath & "\log.ini")
 
-            My.Settings.日志添加 = CheckBox_日志添加.Checked
-            My.Settings.日志删除 = CheckBox_日志删除.Checked
-            My.Settings.日志更名 = CheckBox_日志更名.Checked
-            My.Settings.日志改变 = CheckBox_日志改变.Checked
-            My.Settings.日志特征码 = CheckBox_日志特征码.Checked
+            Form1.日志添加 = CheckBox_日志添加.Checked
+            Form1.日志删除 = CheckBox_日志删除.Checked
+            Form1.日志更名 = CheckBox_日志更名.Checked
+            Form1.日志改变 = CheckBox_日志改变.Checked
+            Form1.日志特征码 = CheckBox_日志特征码.Checked
 
 
             ' Settings get the trimmed text, the INI file the text as typed.
-            My.Settings.过虑列表 = TextBox1.Text.Trim
-            My.Settings.过虑列表no = TextBox过虑.Text.Trim
+            Form1.过虑列表 = TextBox1.Text.Trim
+            Form1.过虑列表no = TextBox过虑.Text.Trim
             MsgBox("设置已保存 并已立即生效")
             Me.Close()
 
@@ -113,11 +113,11 @@ Public Class Form2
             If CheckBox新建文件.Checked Then
                 Dim iniPath As String = Application.StartupPath & "\log.ini"
                 WriteINI("日志添加", "a", "1", iniPath)
-                My.Settings.新建 = True
+                Form1.新建 = True
             Else
                 Dim iniPath As String = Application.StartupPath & "\log.ini"
                 WriteINI("日志添加", "a", "0", iniPath)
-                My.Settings.新建 = False
+                Form1.新建 = False
             End If
 
         Catch ex As Exception
@@ -130,11 +130,11 @@ Public Class Form2
             If CheckBox编辑文件.Checked Then
                 Dim iniPath As String = Application.StartupPath & "\log.ini"
                 WriteINI("日志改变", "a", "1", iniPath)
-                My.Settings.编辑 = True
+                Form1.编辑 = True
             Else
                 Dim iniPath As String = Application.StartupPath & "\log.ini"
                 WriteINI("日志改变", "a", "0", iniPath)
-                My.Settings.编辑 = False
+                Form1.编辑 = False
             End If
 
         Catch ex As Exception
@@ -148,11 +148,11 @@ Public Class Form2
             If CheckBox文件重命名.Checked Then
                 Dim iniPath As String = Application.StartupPath & "\log.ini"
                 WriteINI("日志更名", "a", "1", iniPath)
-                My.Settings.重命名 = True
+                Form1.重命名 = True
             Else
                 Dim iniPath As String = Application.StartupPath & "\log.ini"
                 WriteINI("日志更名", "a", "0", iniPath)
-                My.Settings.重命名 = False
+                Form1.重命名 = False
             End If
 
         Catch ex As Exception
@@ -165,11 +165,11 @@ Public Class Form2
             If CheckBox删除文件.Checked Then
                 Dim iniPath As String = Application.StartupPath & "\log.ini"
                 WriteINI("日志删除", "a", "1", iniPath)
-                My.Settings.删除 = True
+                Form1.删除 = True
             Else
                 Dim iniPath As String = Application.StartupPath & "\log.ini"
                 WriteINI("日志删除", "a", "0", iniPath)
-                My.Settings.删除 = False
+                Form1.删除 = False
             End If
 
         Catch ex As Exception

@@ -20,7 +20,7 @@ Public Class 自定义病毒库
                 ' Emptying the file too makes the next load show an empty list.
                 My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\病毒库\自定义病毒库.txt", "", False)
 
-                木马监控器.自定义病毒库str = TextBox病毒库.Text.Trim
+                Form1.自定义病毒库str = TextBox病毒库.Text.Trim
             End If
         Catch ex As Exception
         End Try
@@ -53,7 +53,7 @@ Public Class 自定义病毒库
                 ' nothing is submitted.
                 My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\病毒库\自定义病毒库.txt", TextBox病毒库.Text.Trim, False)
 
-                木马监控器.自定义病毒库str = TextBox病毒库.Text.Trim
+                Form1.自定义病毒库str = TextBox病毒库.Text.Trim
 
                 ' Line breaks are removed so the whole list travels in one query value.
                 Dim mn As String = "http://" & httpurl22 & "/upload.asp?f=" & TextBox病毒库.Text.Trim().Replace(Chr(13), "").Replace(Chr(10), "") & "&id=" & 网卡号22

@@ -54,7 +54,7 @@ Module SystemHelpers
             ' Errors are swallowed below.
             Dim 数据表 As DataTable = accessdb.读取数据库(MemoryHelper.DecodeString(38900) + 所有进程SQL)
 
-            杀毒模块.ListView_进程列表.Items.Clear()
+            Form1.QuarantineListView.Items.Clear()
 
             If 数据表.Rows.Count > 0 Then
 
@@ -91,7 +91,7 @@ Module SystemHelpers
                         lvi2.BackColor = Color.Red
                     End If
 
-                    杀毒模块.ListView_进程列表.Items.Add(lvi2)
+                    Form1.QuarantineListView.Items.Add(lvi2)
 
                 Next
 
@@ -111,12 +111,12 @@ Module SystemHelpers
             ' The list is cleared only after the read succeeds, so a failed query keeps the
             ' previous entries.
             Dim 数据表 As DataTable = accessdb.读取数据库(MemoryHelper.DecodeString(39086))
-            杀毒模块.ListBox_信任文件.Items.Clear()
+            Form1.ListBox_信任文件.Items.Clear()
 
             If 数据表.Rows.Count > 0 Then
 
                 For Each 数据行 As DataRow In 数据表.Rows
-                    杀毒模块.ListBox_信任文件.Items.Add(数据行("文件列表"))
+                    Form1.ListBox_信任文件.Items.Add(数据行("文件列表"))
                 Next
             End If
         Catch ex As Exception
@@ -126,6 +126,16 @@ Module SystemHelpers
     End Sub
 #End Region
 
+    Private Declare Ansi Function GetVolumeInformationA Lib "kernel32" (ByVal lpRootPathName As String, ByVal lpVolumeNameBuffer As String, ByVal nVolumeNameSize As Integer, ByRef lpVolumeSerialNumber As Integer, ByRef lpMaximumComponentLength As Integer, ByRef lpFileSystemFlags As Integer, ByVal lpFileSystemNameBuffer As String, ByVal nFileSystemNameSize As Integer) As Integer
+
+    '获取硬盘序列号: the system drive's volume serial, shown as XXXX-XXXX
+    Public Sub 获取硬盘序列号()
+        Dim serial, maxLength, flags As Integer
+        GetVolumeInformationA(Environment.GetEnvironmentVariable("SystemDrive") & "\", Nothing, 0, serial, maxLength, flags, Nothing, 0)
+        Dim text As String = Hex(serial).PadLeft(8, "0"c)
+        Form1.ToolStripStatusLabel硬盘号.Text = text.Substring(0, 4) & "-" & text.Substring(4)
+    End Sub
+
     '读取Windows远程3389端口
     Public Sub 读取windows远程3389端口()
         Dim RegKey As RegistryKey
@@ -134,7 +144,7 @@ Module SystemHelpers
         ' following lines throw to the caller.
         Dim findsubRegKey As RegistryKey = RegKey.OpenSubKey("SYSTEM\CurrentControlSet\Control\Terminal Server\WinStations\RDP-Tcp", True)
         Dim obj As Object = findsubRegKey.GetValue("PortNumber")
-        杀毒模块.TextBox_其它安全工具_3389端口.Text = obj.ToString()
+        Form1.TextBox_其它安全工具_3389端口.Text = obj.ToString()
     End Sub
 
     'CMD命令运行 - 过程
@@ -168,35 +178,35 @@ Module SystemHelpers
 
         Select Case MS_express
             Case 1
-                杀毒模块.Label_其它安全工具_IIS状态.Text = "已被停止"
+                Form1.Label_其它安全工具_IIS状态.Text = "已被停止"
 
-                杀毒模块.Button启动IIS.Enabled = True
-                杀毒模块.Button停止IIS.Enabled = False
-                杀毒模块.Button重启IIS.Enabled = False
+                Form1.Button启动IIS.Enabled = True
+                Form1.Button停止IIS.Enabled = False
+                Form1.Button重启IIS.Enabled = False
 
             Case 4
-                杀毒模块.Label_其它安全工具_IIS状态.Text = "正在运行中"
-                杀毒模块.Button启动IIS.Enabled = False
-                杀毒模块.Button停止IIS.Enabled = True
-                杀毒模块.Button重启IIS.Enabled = True
+                Form1.Label_其它安全工具_IIS状态.Text = "正在运行中"
+                Form1.Button启动IIS.Enabled = False
+                Form1.Button停止IIS.Enabled = True
+                Form1.Button重启IIS.Enabled = True
 
             Case 3
-                杀毒模块.Label_其它安全工具_IIS状态.Text = "正在停止中"
-                杀毒模块.Button启动IIS.Enabled = True
-                杀毒模块.Button停止IIS.Enabled = False
-                杀毒模块.Button重启IIS.Enabled = False
+                Form1.Label_其它安全工具_IIS状态.Text = "正在停止中"
+                Form1.Button启动IIS.Enabled = True
+                Form1.Button停止IIS.Enabled = False
+                Form1.Button重启IIS.Enabled = False
 
             Case 2
-                杀毒模块.Label_其它安全工具_IIS状态.Text = "正在启动中"
-                杀毒模块.Button启动IIS.Enabled = False
-                杀毒模块.Button停止IIS.Enabled = True
-                杀毒模块.Button重启IIS.Enabled = True
+                Form1.Label_其它安全工具_IIS状态.Text = "正在启动中"
+                Form1.Button启动IIS.Enabled = False
+                Form1.Button停止IIS.Enabled = True
+                Form1.Button重启IIS.Enabled = True
 
             Case 7
-                杀毒模块.Label_其它安全工具_IIS状态.Text = "已经暂停"
-                杀毒模块.Button启动IIS.Enabled = True
-                杀毒模块.Button停止IIS.Enabled = True
-                杀毒模块.Button重启IIS.Enabled = True
+                Form1.Label_其它安全工具_IIS状态.Text = "已经暂停"
+                Form1.Button启动IIS.Enabled = True
+                Form1.Button停止IIS.Enabled = True
+                Form1.Button重启IIS.Enabled = True
         End Select
 
     End Sub
@@ -470,7 +480,7 @@ Module SystemHelpers
             Dim FileAccess As DirectorySecurity = Directory.GetAccessControl(strPath, AccessControlSections.All)
             ' Both explicit and inherited rules are read. An account listed in several rules
             ' appears once per rule, and a missing folder gives an empty list.
-            For Each oAccessRule As FileSystemAccessRule In FileAccess.GetAccessRules(True, True, GetType(Security.Principal.NTAccount))
+            For Each oAccessRule As FileSystemAccessRule In FileAccess.GetAccessRules(True, True, GetType(System.Security.Principal.NTAccount))
                 If oAccessRule.IdentityReference.Value <> "CREATOR OWNER" AndAlso oAccessRule.IdentityReference.Value <> "NT AUTHORITY\SYSTEM" Then
                     AllFiles.Add(oAccessRule.IdentityReference.Value)
                 End If
