@@ -4,8 +4,8 @@ Imports Microsoft.VisualBasic.FileIO
 Public Class Service1
     Inherits System.ServiceProcess.ServiceBase
 
-    Private path As String = AppDomain.CurrentDomain.BaseDirectory + "server.ini"
-    Private path2 As String = AppDomain.CurrentDomain.BaseDirectory
+    Private path As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "server.ini")
+    Private path2 As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
     Private Declare Ansi Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, _
                         ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Private Declare Ansi Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, _

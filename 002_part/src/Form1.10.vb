@@ -15,7 +15,7 @@ Partial Public Class Form1
     Private Sub ApplySynFloodSetting(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox防止SYN洪水攻击.Click
         Dim AA01 As String
         Try
-            AA01 = Application.StartupPath & "\set.ini"
+            AA01 = Application.StartupPath & "\data\config\SynResist.ini"
             If CheckBox防止SYN洪水攻击.Checked = True Then
                 Dim localmachine1 As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine
                 Dim AA02 = localmachine1.OpenSubKey("SYSTEM\CurrentControlSet\Services\Tcpip\Parameters", True)
@@ -32,7 +32,7 @@ Partial Public Class Form1
 
                 ' The INI write comes after the registry change, so a failed registry step leaves
                 ' the saved state unchanged.
-                WriteINI("CheckBox其它安全工具", "防止SYN洪水攻击", CStr(CheckBox防止SYN洪水攻击.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enable", CStr(CheckBox防止SYN洪水攻击.Checked), AA01)  '写入配置文件
                 MsgBox("注册表防止SYN洪水攻击已经被拨正！")
             Else
                 ' Unchecking never touches the registry; it only records the state and tells the
@@ -42,7 +42,7 @@ Partial Public Class Form1
                 If AA03 = True Then
                     EncodingDetection.SystemHelpers.RunCommand("【成功】""关闭防止SYN洪水攻击""功能！" & Application.StartupPath & "\lsass.exe") '记录运行情况到历史记录
                 End If
-                WriteINI("CheckBox其它安全工具", "防止SYN洪水攻击", CStr(CheckBox防止SYN洪水攻击.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enable", CStr(CheckBox防止SYN洪水攻击.Checked), AA01)  '写入配置文件
 
                 EncodingDetection.SystemHelpers.RunCommand("【成功】已经关闭""防止SYN洪水攻击""功能！但系统重启后还是生效！")
 
@@ -108,11 +108,11 @@ Partial Public Class Form1
 
         Try
 
-            Dim AA06 As String = Application.StartupPath & "\set.ini"
+            Dim AA06 As String = Application.StartupPath & "\data\config\iisautorestart.ini"
 
-            WriteINI("CheckBox其它安全工具", "定时重启iis", CStr(CheckBox_其它安全工具_定时重启iis.Checked), AA06)  '写入配置文件
-            WriteINI("CheckBox其它安全工具", "定时重启iis时", CStr(ComboBox_其它安全工具_定时重启iis时.Text), AA06)  '写入配置文件
-            WriteINI("CheckBox其它安全工具", "定时重启iis分", CStr(ComboBox_其它安全工具_定时重启iis分.Text), AA06)  '写入配置文件
+            WriteINI("Data", "enable", CStr(CheckBox_其它安全工具_定时重启iis.Checked), AA06)  '写入配置文件
+            WriteINI("Data", "hour", CStr(ComboBox_其它安全工具_定时重启iis时.Text), AA06)  '写入配置文件
+            WriteINI("Data", "minute", CStr(ComboBox_其它安全工具_定时重启iis分.Text), AA06)  '写入配置文件
 
             IisRestartEnabled = CheckBox_其它安全工具_定时重启iis.Checked
             IisRestartHour = ComboBox_其它安全工具_定时重启iis时.Text
@@ -131,12 +131,12 @@ Partial Public Class Form1
     Private Sub SaveServerRestartSettings(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox其它安全工具_定时重启系统.Click
 
         Try
-            Dim AA06 As String = Application.StartupPath & "\set.ini"
+            Dim AA06 As String = Application.StartupPath & "\data\config\TimingRestart.ini"
 
 
-            WriteINI("CheckBox其它安全工具", "定时重启系统", CStr(CheckBox其它安全工具_定时重启系统.Checked), AA06)  '写入配置文件
-            WriteINI("CheckBox其它安全工具", "定时重启服务器时", CStr(ComboBox其它安全工具_定时重启服务器时.Text), AA06)  '写入配置文件
-            WriteINI("CheckBox其它安全工具", "定时重启服务器分", CStr(ComboBox其它安全工具_定时重启服务器分.Text), AA06)  '写入配置文件
+            WriteINI("Data", "enable", CStr(CheckBox其它安全工具_定时重启系统.Checked), AA06)  '写入配置文件
+            WriteINI("Data", "hour", CStr(ComboBox其它安全工具_定时重启服务器时.Text), AA06)  '写入配置文件
+            WriteINI("Data", "minute", CStr(ComboBox其它安全工具_定时重启服务器分.Text), AA06)  '写入配置文件
 
             ServerRestartEnabled = CheckBox其它安全工具_定时重启系统.Checked
             ServerRestartHour = ComboBox其它安全工具_定时重启服务器时.Text
@@ -151,18 +151,18 @@ Partial Public Class Form1
 #Region "关闭提示方法"
     Private Sub ApplyWscriptShellSetting(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox_关闭WscriptShell.Click
         Try
-            Dim AA01 As String = Application.StartupPath & "\set.ini"
+            Dim AA01 As String = Application.StartupPath & "\data\config\WscriptShell.ini"
             ' Checked means the WscriptShell launch prompt is turned off; the flag is stored under
-            ' the key 关闭WscriptShell.
+            ' the key enable.
             If CheckBox_关闭WscriptShell.Checked = True Then
 
                 EncodingDetection.SystemHelpers.RunCommand("【注意】你关闭了剑儿 使用系统 WscriptShell.dll 组件启动程序 的提示信息！这有助于进行误报/漏报大流行时，经常会快速定位攻击者的手法！")
-                WriteINI("CheckBox其它安全工具", "关闭WscriptShell", CStr(CheckBox_关闭WscriptShell.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enable", CStr(CheckBox_关闭WscriptShell.Checked), AA01)  '写入配置文件
                 MsgBox("已经关闭 使用系统 WscriptShell.dll 组件启动程序 的提示信息！")
             Else
 
                 EncodingDetection.SystemHelpers.RunCommand("【注意】你打开了剑儿 使用系统 WscriptShell.dll 组件启动程序 的提示信息！请注意最近运行的可疑日志！")
-                WriteINI("CheckBox其它安全工具", "关闭WscriptShell", CStr(CheckBox_关闭WscriptShell.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enable", CStr(CheckBox_关闭WscriptShell.Checked), AA01)  '写入配置文件
                 MsgBox("已经打开 使用系统 WscriptShell.dll 组件启动程序 的提示信息！", MsgBoxStyle.OkOnly)
             End If
         Catch ex As Exception
@@ -172,17 +172,17 @@ Partial Public Class Form1
     Private Sub ApplyShellApplicationSetting(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox_关闭shellapplication.Click
         Try
 
-            Dim AA01 As String = Application.StartupPath & "\set.ini"
+            Dim AA01 As String = Application.StartupPath & "\data\config\WscriptShell.ini"
 
             If CheckBox_关闭shellapplication.Checked = True Then
 
                 EncodingDetection.SystemHelpers.RunCommand("【注意】你打开了剑儿 使用系统 Shell.Application.ShellExecute 组件启动程序 的提示信息！请注意木马扩散过程！")
-                WriteINI("CheckBox其它安全工具", "关闭WscriptShell", CStr(CheckBox_关闭WscriptShell.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enableShellApplication", CStr(CheckBox_关闭shellapplication.Checked), AA01)  '写入配置文件
                 MsgBox("已经打开 使用系统 Shell.Application.ShellExecute 组件启动程序 的提示信息！", MsgBoxStyle.OkOnly)
             Else
 
                 EncodingDetection.SystemHelpers.RunCommand("【注意】你关闭了剑儿 使用系统 Shell.Application.ShellExecute 组件启动程序 的提示信息！这有助于进行误报/漏报大流行时，经常会快速定位攻击者的手法！")
-                WriteINI("CheckBox其它安全工具", "关闭WscriptShell", CStr(CheckBox_关闭WscriptShell.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enableShellApplication", CStr(CheckBox_关闭shellapplication.Checked), AA01)  '写入配置文件
                 MsgBox("已经关闭 使用系统 Shell.Application.ShellExecute 组件启动程序 的提示信息！")
             End If
         Catch ex As Exception

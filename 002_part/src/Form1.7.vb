@@ -247,9 +247,8 @@ Partial Public Class Form1
                 Dim FI As FileInfo
                 Dim fstreamWriter As StreamWriter
                 Dim fpath As String
-                ' The name follows the current culture's short date format. Now.Date is midnight,
-                ' so VB's date-to-string conversion leaves out the time.
-                fpath = Application.StartupPath & "\data\Log\" & Now.Date & ".txt"
+                ' The name is the date as yyyy-M-d, which holds no path separator.
+                fpath = Application.StartupPath & "\data\Log\" & Now.ToString("yyyy-M-d") & ".txt"
                 If My.Computer.FileSystem.FileExists(fpath) = False Then '检查是否存在文件
                     FI = New FileInfo(fpath)  '我只是给文件路径，让它创建文件
                     fstreamWriter = FI.CreateText()

@@ -349,7 +349,7 @@ Partial Public Class Form1
         Try
             ' The hour and minute settings are strings compared with the clock. The task runs on
             ' every tick that falls in the matching minute.
-            If IisRestartEnabled = True And Now.Hour = 计划任务小时 And Now.Minute = 计划任务分钟 Then
+            If IisRestartEnabled = True And Now.Hour = IisRestartHour And Now.Minute = IisRestartMinute Then
                 OnMaintenanceTick(Nothing, Nothing)
             End If
             If ServerRestartEnabled = True And Now.Hour = ServerRestartHour And Now.Minute = ServerRestartMinute Then
@@ -363,17 +363,17 @@ Partial Public Class Form1
     '防止ASP加密的木马运行 
     Private Sub OnApplyAspProtection(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles CheckBox_防止ASP加密的木马运行.Click
         Try
-            Dim str防止ASP加密的木马运行INI路径 As String = Application.StartupPath + "\set\AntiMuXiangCongZiDongYunXingLog.ini"
+            Dim str防止ASP加密的木马运行INI路径 As String = Application.StartupPath + "\data\config\防木马.ini"
 
             If CheckBox_防止ASP加密的木马运行.Checked = True Then
                 EncodingDetection.SystemHelpers.RunCommand("设置程序开机自动运行启动" + Application.StartupPath + "\set\剑儿主程序.exe")
                 EncodingDetection.SystemHelpers.RunCommand("开 始 设 置 注 册 表 令 程 序 开 机 自 动 运 行 启 动 ...")
                 ' The checkbox state is stored so the setting can be read back later.
-                WriteINI("防止ASP加密的木马运行", "防止ASP加密的木马运行", CheckBox_防止ASP加密的木马运行.Checked, str防止ASP加密的木马运行INI路径)
+                WriteINI("Data", "阻止加密木马", CheckBox_防止ASP加密的木马运行.Checked, str防止ASP加密的木马运行INI路径)
                 MsgBox("成功设置防止ASP加密的木马运行")
             Else
                 EncodingDetection.SystemHelpers.RunCommand("未设置程序自动开机自动运行启动：" + Application.StartupPath + "\set\剑儿主程序.exe")
-                WriteINI("防止ASP加密的木马运行", "防止ASP加密的木马运行", CheckBox_防止ASP加密的木马运行.Checked, str防止ASP加密的木马运行INI路径)
+                WriteINI("Data", "阻止加密木马", CheckBox_防止ASP加密的木马运行.Checked, str防止ASP加密的木马运行INI路径)
                 MsgBox("已取消防止ASP加密的木马运行")
             End If
         Catch ex As Exception
