@@ -20,6 +20,17 @@ static char *unix_path(const char *path)
     return p;
 }
 
+/* The programs declare these calls with ByVal String, which Mono marshals as VBByRefStr: after
+ * the call it reads each string back as UTF-8, as many bytes as the string had characters. An
+ * input string is left as ASCII so that any such prefix of it reads back; the callers pass
+ * copies, so nothing they keep changes. */
+static void settle(const char *s)
+{
+    for (char *c = (char *)s; c && *c; c++)
+        if ((unsigned char)*c >= 0x80)
+            *c = '?';
+}
+
 typedef struct { char **lines; int count; } ini_file;
 
 static ini_file ini_read(const char *path)
@@ -114,11 +125,13 @@ unsigned int GetPrivateProfileStringA(const char *section, const char *key, cons
     if (size == 0)
         n = 0;
     else if (n > size - 1)
-        n = size - 1;
+        for (n = size - 1; n > 0 && ((unsigned char)value[n] & 0xC0) == 0x80; n--)
+            ;                                 /* cut at a character's start */
     memcpy(result, value, n);
     if (size)
         result[n] = 0;
     ini_free(&f);
+    settle(section), settle(key), settle(def), settle(file);
     return (unsigned int)n;
 }
 
@@ -139,6 +152,7 @@ int WritePrivateProfileStringA(const char *section, const char *key, const char 
     free(name);
     if (!out) {
         ini_free(&f);
+        settle(section), settle(key), settle(value), settle(file);
         return 0;
     }
     for (int i = 0; i < f.count; i++) {
@@ -152,6 +166,7 @@ int WritePrivateProfileStringA(const char *section, const char *key, const char 
         fprintf(out, "[%s]\r\n%s\r\n", section, entry);
     fclose(out);
     ini_free(&f);
+    settle(section), settle(key), settle(value), settle(file);
     return 1;
 }
 

@@ -294,7 +294,7 @@ Partial Public Class Form1
             For i As Integer = 0 To _fileCount - 1
                 Dim fd As Object = _pendingFiles(i)
                 If fd.path = sddb Then
-                    fd.停止监控目录()
+                    fd.Dispose()
                 End If
             Next
             ' With nothing selected, SelectedIndex is -1 and this throws. The Catch then leaves

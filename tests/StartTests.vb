@@ -1,0 +1,38 @@
+Imports 剑儿服务器木马监控器
+
+Public Class StartTests
+    <Fact>
+    Public Sub StartShowsTheSplashThenAMainWindowThatRestoresSettingsAndStaysUnlicensed()
+        Dim main As Form1 = App.Main
+        Dim watched As String = App.NewFolder()
+        Dim ini As String = IO.Path.Combine(App.Folder, "server.ini")
+        IO.File.WriteAllText(ini, "[监控目录]" & vbCrLf & "ML=" & watched & "|" & vbCrLf & "[setup]" & vbCrLf & "protect=Enabled" & vbCrLf)
+        IO.File.WriteAllText(IO.Path.Combine(App.Folder, "log.ini"), "[过虑]" & vbCrLf & "a=.log" & vbCrLf & "[日志删除]" & vbCrLf & "a=0" & vbCrLf)
+        Try
+            Dim application As New 剑儿服务器木马监控器.My.MyApplication()
+            App.Invoke(application, "OnCreateSplashScreen")
+            Assert.IsType(Of 启动窗口)(application.SplashScreen)
+            App.Invoke(application, "OnCreateMainForm")
+            Assert.Same(main, App.Run(Function() GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase).GetProperty("MainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(application)))
+
+            Dim form As Form1 = App.Run(Function() New Form1())
+            App.Run(Sub() form.Show())
+            Assert.Equal({watched}, App.Run(Function() form.ListBox监控目录.Items.Cast(Of String)().ToArray()))
+            Assert.True(form.CheckBox改名保护.Checked)
+            Assert.Equal(".log", form.过虑列表no)
+            Assert.False(form.日志删除)
+            Assert.False(form.删除)
+            Assert.True(form.日志添加)
+            Assert.True(form.Timer_每分.Enabled)
+            ' The licence agent refuses: the check keeps polling and the window stays unlicensed.
+            Assert.Equal("", form.getpage("http://localhost:521/check.asp?id="))
+            Threading.Thread.Sleep(4000)
+            Assert.False(form.IsDisposed)
+            Assert.Equal("{2966}", form.注册)
+            App.Run(Sub() form.Dispose())
+        Finally
+            IO.File.Delete(ini)
+            App.RestoreShipped("log.ini")
+        End Try
+    End Sub
+End Class
