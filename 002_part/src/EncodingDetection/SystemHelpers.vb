@@ -131,7 +131,7 @@ Module SystemHelpers
     '获取硬盘序列号: the system drive's volume serial, shown as XXXX-XXXX
     Public Sub 获取硬盘序列号()
         Dim serial, maxLength, flags As Integer
-        GetVolumeInformationA(Environment.GetEnvironmentVariable("SystemDrive") & "\", Nothing, 0, serial, maxLength, flags, Nothing, 0)
+        GetVolumeInformationA(Environment.GetEnvironmentVariable("SystemDrive") & "\", "", 0, serial, maxLength, flags, "", 0)
         Dim text As String = Hex(serial).PadLeft(8, "0"c)
         Form1.ToolStripStatusLabel硬盘号.Text = text.Substring(0, 4) & "-" & text.Substring(4)
     End Sub
