@@ -126,6 +126,7 @@ Public Class DataTests
         Log("新建文件", "/srv/recent.asp", Now.AddDays(-1))
         Dim logFile As String = IO.Path.Combine(App.Folder, "Data/Log/2026-1-1.txt")
         IO.File.WriteAllText(logFile, "x")
+        App.Run(Sub() main.TabControl1.SelectedIndex = 0)
         App.Run(Sub() main.TabControl1.SelectedIndex = 1)
         Assert.Contains("2026-1-1.txt", App.Run(Function() main.ListBox日志列表.Items.Cast(Of String)().ToArray()))
         Assert.Equal({"/srv/recent.asp", "/srv/old-new.asp", "/srv/old-gone.asp"}, App.Run(Function() main.QuarantineListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text).ToArray()))

@@ -35,6 +35,7 @@ Public Class SettingsTests
             Assert.False(main.编辑)
             App.Tick(settings.CheckBox编辑文件, True)
             Assert.True(main.编辑)
+            App.Run(Sub() settings.Close())
 
             settings = Show(Function() New Form2())
             Assert.Equal("wwwroot", settings.TextBox1.Text)
