@@ -91,11 +91,7 @@ Public Class DataTests
         App.Click(main.添加信任ToolStripMenuItem)
         Assert.Equal(2, accessdb.读取数据库("select * from 信任文件 where 类别='信任文件'").Rows.Count)
 
-        Dim dialog As 信任文件 = App.Run(Function()
-                                          Dim form As New 信任文件()
-                                          form.Show()
-                                          Return form
-                                      End Function)
+        Dim dialog As 信任文件 = App.Show(Function() New 信任文件())
         Assert.Equal({"/srv/www/a.asp", "/srv/www/b.asp"}, App.Run(Function() dialog.ListView_信任文件.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text).ToArray()))
         App.Run(Sub() dialog.ListView_信任文件.Items(0).Selected = True)
         App.Click(dialog.删除该信任ToolStripMenuItem)
@@ -131,11 +127,7 @@ Public Class DataTests
         Assert.Contains("2026-1-1.txt", App.Run(Function() main.ListBox日志列表.Items.Cast(Of String)().ToArray()))
         Assert.Equal({"/srv/recent.asp", "/srv/old-new.asp", "/srv/old-gone.asp"}, App.Run(Function() main.QuarantineListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text).ToArray()))
 
-        Dim dialog As 删除日志 = App.Run(Function()
-                                          Dim form As New 删除日志()
-                                          form.Show()
-                                          Return form
-                                      End Function)
+        Dim dialog As 删除日志 = App.Show(Function() New 删除日志())
         App.Shown()
         App.Click(dialog.Button确定删除)
         App.Run(Sub()
@@ -181,11 +173,7 @@ Public Class DataTests
         Dim main As Form1 = App.Main
         Dim file As String = IO.Path.Combine(App.Folder, "病毒库/自定义病毒库.txt")
         Try
-            Dim library As 自定义病毒库 = App.Run(Function()
-                                                  Dim form As New 自定义病毒库()
-                                                  form.Show()
-                                                  Return form
-                                              End Function)
+            Dim library As 自定义病毒库 = App.Show(Function() New 自定义病毒库())
             App.Run(Sub() library.TextBox病毒库.Text = "eval(request|exec")
             App.Shown()
             App.Click(library.Button确定保存)
@@ -201,11 +189,7 @@ Public Class DataTests
             Assert.Equal("eval(request|execute(", main.自定义病毒库str)
             Assert.True(library.IsDisposed)
 
-            library = App.Run(Function()
-                                  Dim form As New 自定义病毒库()
-                                  form.Show()
-                                  Return form
-                              End Function)
+            library = App.Show(Function() New 自定义病毒库())
             Assert.Equal("eval(request|execute(", library.TextBox病毒库.Text)
             App.Click(library.Button清空特征码)
             Assert.Equal("", IO.File.ReadAllText(file))

@@ -2,7 +2,7 @@ Imports 剑儿服务器木马监控器
 
 Public Class FolderTests
     Private Shared Sub AddFolder(ByVal main As Form1, ByVal folder As String)
-        App.Run(Sub() DirectCast(App.Field(main, "folderBrowserDialog1"), FolderBrowserDialog).SelectedPath = folder)
+        App.ChooseFolder(main, folder)
         App.Click(main.Button添加目录)
     End Sub
 

@@ -55,6 +55,20 @@ Public NotInheritable Class App
         End Get
     End Property
 
+    ''' <summary>Makes and shows a window on the UI thread.</summary>
+    Public Shared Function Show(Of T As Form)(ByVal make As Func(Of T)) As T
+        Return Run(Function()
+                       Dim form As T = make()
+                       form.Show()
+                       Return form
+                   End Function)
+    End Function
+
+    ''' <summary>The folder the main window's folder dialog will give.</summary>
+    Public Shared Sub ChooseFolder(ByVal main As Form1, ByVal folder As String)
+        Run(Sub() DirectCast(Field(main, "folderBrowserDialog1"), FolderBrowserDialog).SelectedPath = folder)
+    End Sub
+
     Public Shared Sub Run(ByVal action As Action)
         Host.Invoke(action)
     End Sub

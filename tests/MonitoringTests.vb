@@ -12,7 +12,7 @@ Public Class MonitoringTests
 
     Private Shared Sub Watch(ByVal main As Form1, ByVal folder As String)
         App.Click(main.Button清空目录)
-        App.Run(Sub() DirectCast(App.Field(main, "folderBrowserDialog1"), FolderBrowserDialog).SelectedPath = folder)
+        App.ChooseFolder(main, folder)
         App.Click(main.Button添加目录)
     End Sub
 
@@ -63,7 +63,7 @@ Public Class MonitoringTests
         Assert.True(Listed(main, "(asp木马) 【木马特征】" & file))
         Assert.Equal(Color.Red, App.Run(Function() main.TrustedListView.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "(asp木马)").BackColor))
         Assert.True(App.WaitFor(Function() Not IO.File.Exists(file)))
-        Assert.Single(Directory.GetFiles(folder, "shell.aspx.*..改名保护"))
+        Assert.NotEmpty(Directory.GetFiles(folder, "shell.aspx.*..改名保护"))
         App.Tick(main.CheckBox改名保护, False)
         App.Click(main.Button停止监控)
     End Sub

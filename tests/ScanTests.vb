@@ -8,7 +8,6 @@ Public Class ScanTests
     Private Shared Function Scan(ByVal main As Form1, ByVal folder As String, ByVal types As String, ByVal find As String, ByVal replaceWith As String) As String()
         App.Run(Sub()
                     main.LB_查杀_目录.Items.Clear()
-                    DirectCast(App.Field(main, "folderBrowserDialog1"), FolderBrowserDialog).SelectedPath = folder
                     main.TB_查杀_文件类型.Text = types
                     main.TB_查杀_木马内容.Text = find
                     main.TB_查杀_替换内容.Text = replaceWith
@@ -16,6 +15,7 @@ Public Class ScanTests
                     main.CB_查杀_查找木马.Checked = True
                     main.特征码 = "eval(request"
                 End Sub)
+        App.ChooseFolder(main, folder)
         App.Click(main.BT_查杀_添加目录)
         App.Click(main.BT_查杀_开始查杀)
         Assert.Equal("停止查杀", main.BT_查杀_开始查杀.Text)
@@ -56,11 +56,7 @@ Public Class ScanTests
         Dim folder As String = App.NewFolder()
         Dim file As String = Path.Combine(folder, "page.asp")
         IO.File.WriteAllText(file, "木马 page", New UnicodeEncoding(False, True))
-        Dim viewer As 查看内容 = App.Run(Function()
-                                           Dim form As New 查看内容() With {.路径地址 = file}
-                                           form.Show()
-                                           Return form
-                                       End Function)
+        Dim viewer As 查看内容 = App.Show(Function() New 查看内容() With {.路径地址 = file})
         Assert.Equal(file, viewer.TextBox路径.Text)
         Assert.Equal("木马 page", viewer.TextBox内容.Text)
         App.Click(viewer.Button打开文件目录)

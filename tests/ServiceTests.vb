@@ -19,6 +19,8 @@ Public Class ServiceTests
     Public Sub WatchdogStartsTheMonitorFromItsFolderOnlyWhenAutoIsTrue()
         Dim ini As String = IO.Path.Combine(App.Folder, "server.ini")
         Dim service As New Service1()
+        ' The designer starts Timer2; OnStop stops it, so only these calls check.
+        App.Invoke(service, "OnStop")
         For Each monitor As Process In Monitors()
             monitor.Kill()
         Next
@@ -33,6 +35,8 @@ Public Class ServiceTests
             IO.File.WriteAllText(ini, "[automatic]" & vbCrLf & "AUTO=True" & vbCrLf)
             service.ss()
             Assert.True(App.WaitFor(Function() Monitors().Length = 1, 10))
+            Threading.Thread.Sleep(1000)
+            Assert.Single(Monitors())
         Finally
             For Each monitor As Process In Monitors()
                 monitor.Kill()

@@ -1,20 +1,12 @@
 Imports 剑儿服务器木马监控器
 
 Public Class SettingsTests
-    Private Shared Function Show(Of T As Form)(ByVal make As Func(Of T)) As T
-        Return App.Run(Function()
-                           Dim form As T = make()
-                           form.Show()
-                           Return form
-                       End Function)
-    End Function
-
     <Fact>
     Public Sub MonitorSettingsAreSavedToLogIniInForceAtOnceAndLoadedAgain()
         Dim main As Form1 = App.Main
         Dim ini As String = IO.Path.Combine(App.Folder, "log.ini")
         Try
-            Dim settings As Form2 = Show(Function() New Form2())
+            Dim settings As Form2 = App.Show(Function() New Form2())
             Assert.True(settings.CheckBox_日志删除.Checked)
             App.Run(Sub()
                         settings.TextBox1.Text = "wwwroot"
@@ -29,7 +21,7 @@ Public Class SettingsTests
             Assert.False(main.日志删除)
             Assert.Equal("False", main.GetINI("日志删除", "a", "", ini))
 
-            settings = Show(Function() New Form2())
+            settings = App.Show(Function() New Form2())
             App.Tick(settings.CheckBox编辑文件, False)
             Assert.Equal("0", main.GetINI("日志改变", "a", "", ini))
             Assert.False(main.编辑)
@@ -37,7 +29,7 @@ Public Class SettingsTests
             Assert.True(main.编辑)
             App.Run(Sub() settings.Close())
 
-            settings = Show(Function() New Form2())
+            settings = App.Show(Function() New Form2())
             Assert.Equal("wwwroot", settings.TextBox1.Text)
             Assert.Equal(".log|cache", settings.TextBox过虑.Text)
             Assert.False(settings.CheckBox_日志删除.Checked)
@@ -101,7 +93,7 @@ Public Class SettingsTests
             Assert.True(main.Timer发送邮件.Enabled)
             Assert.Equal(30 * 60 * 1000, main.Timer发送邮件.Interval)
 
-            mail = Show(Function() New Emai())
+            mail = App.Show(Function() New Emai())
             Assert.Equal("ops.admin@example.com", mail.TextBoxmail.Text)
             Assert.Equal(1, mail.ComboBox状态.SelectedIndex)
             App.Run(Sub() mail.Close())

@@ -15,8 +15,7 @@ Public Class StartTests
             App.Invoke(application, "OnCreateMainForm")
             Assert.Same(main, App.Run(Function() GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase).GetProperty("MainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(application)))
 
-            Dim form As Form1 = App.Run(Function() New Form1())
-            App.Run(Sub() form.Show())
+            Dim form As Form1 = App.Show(Function() New Form1())
             Assert.Equal({watched}, App.Run(Function() form.ListBox监控目录.Items.Cast(Of String)().ToArray()))
             Assert.True(form.CheckBox改名保护.Checked)
             Assert.Equal(".log", form.过虑列表no)
