@@ -95,6 +95,14 @@ Public Class ToolsTests
     <Fact>
     Public Sub SynFloodAndRemoteDesktopPortAreSetInTheRegistry()
         Dim main As Form1 = App.Main
+        Dim setPort = Sub(port As Integer)
+                          For Each path As String In {RdpTcp, Tds}
+                              Using key As RegistryKey = Registry.LocalMachine.OpenSubKey(path, True)
+                                  key.SetValue("PortNumber", port, RegistryValueKind.DWord)
+                              End Using
+                          Next
+                      End Sub
+        setPort(3389)
         Using key As RegistryKey = Registry.LocalMachine.OpenSubKey(Tcpip, True)
             If key.GetValue("SynAttackProtect") IsNot Nothing Then key.DeleteValue("SynAttackProtect")
         End Using
@@ -105,6 +113,8 @@ Public Class ToolsTests
             Assert.Equal(1, Registry.LocalMachine.OpenSubKey(Tcpip).GetValue("SynAttackProtect"))
             Assert.Equal("True", Config(main, "SynResist.ini", "enable"))
 
+            SelectToolsTab(main)
+            Assert.Equal("3389", main.TextBox_其它安全工具_3389端口.Text)
             App.Run(Sub() main.TextBox_其它安全工具_3389端口.Text = " 3390 ")
             App.Click(main.Button_其它安全工具_确定修改3389)
             Assert.Equal(3390, Registry.LocalMachine.OpenSubKey(RdpTcp).GetValue("PortNumber"))
@@ -114,9 +124,7 @@ Public Class ToolsTests
             Assert.Equal(3390, Registry.LocalMachine.OpenSubKey(RdpTcp).GetValue("PortNumber"))
         Finally
             App.RestoreShipped("data/config/SynResist.ini")
-            For Each path As String In {RdpTcp, Tds}
-                Registry.LocalMachine.OpenSubKey(path, True).SetValue("PortNumber", 3389, RegistryValueKind.DWord)
-            Next
+            setPort(3389)
         End Try
     End Sub
 End Class

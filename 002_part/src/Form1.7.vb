@@ -90,6 +90,7 @@ Partial Public Class Form1
                 ' after every setting above has loaded.
                 StartMonitorThread(Nothing, Nothing)
                 SystemHelpers.获取硬盘序列号()
+                SystemHelpers.读取windows远程3389端口()
             End If
         Catch ex As Exception
 
