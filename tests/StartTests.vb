@@ -8,6 +8,8 @@ Public Class StartTests
         Dim ini As String = IO.Path.Combine(App.Folder, "server.ini")
         IO.File.WriteAllText(ini, "[监控目录]" & vbCrLf & "ML=" & watched & "|" & vbCrLf & "[setup]" & vbCrLf & "protect=Enabled" & vbCrLf)
         IO.File.WriteAllText(IO.Path.Combine(App.Folder, "log.ini"), "[过虑]" & vbCrLf & "a=.log" & vbCrLf & "[日志删除]" & vbCrLf & "a=0" & vbCrLf)
+        IO.File.WriteAllText(IO.Path.Combine(App.Folder, "Docunment/服务器邮箱设置.ini"), "[发送信息]" & vbCrLf & "收件人=ops.admin@example.com" & vbCrLf & "邮件状态=1" & vbCrLf & "邮件每隔=45" & vbCrLf & "邮件方式=1" & vbCrLf)
+        IO.File.WriteAllText(IO.Path.Combine(App.Folder, "MySkin.ini"), "SkinFile=3;StripType=7")
         Try
             Dim application As New 剑儿服务器木马监控器.My.MyApplication()
             App.Invoke(application, "OnCreateSplashScreen")
@@ -23,6 +25,10 @@ Public Class StartTests
             Assert.False(form.删除)
             Assert.True(form.日志添加)
             Assert.True(form.Timer_每分.Enabled)
+            Assert.Equal("ops.admin@example.com", form.收件人)
+            Assert.True(form.Timer发送邮件.Enabled)
+            Assert.Equal(45 * 60 * 1000, form.Timer发送邮件.Interval)
+            Assert.Equal("SkinFile=3;StripType=7", form.SkinEngine1.SkinFile)
             ' The licence agent refuses: the check keeps polling and the window stays unlicensed.
             Assert.Equal("", form.getpage("http://localhost:521/check.asp?id="))
             Threading.Thread.Sleep(4000)
@@ -32,6 +38,8 @@ Public Class StartTests
         Finally
             IO.File.Delete(ini)
             App.RestoreShipped("log.ini")
+            App.RestoreShipped("Docunment/服务器邮箱设置.ini")
+            IO.File.Delete(IO.Path.Combine(App.Folder, "MySkin.ini"))
         End Try
     End Sub
 End Class
