@@ -5,12 +5,7 @@
 Namespace ServiceProcess
     Public Enum ServiceControllerStatus
         Stopped = 1
-        StartPending = 2
-        StopPending = 3
         Running = 4
-        ContinuePending = 5
-        PausePending = 6
-        Paused = 7
     End Enum
 
     Public Class ServiceController
