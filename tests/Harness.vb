@@ -49,6 +49,7 @@ Public NotInheritable Class App
         Get
             Return Run(Function()
                            Dim form As Form1 = 剑儿服务器木马监控器.My.MyProject.Forms.Form1
+                           Quiet(form)
                            If Not form.Visible Then form.Show()
                            Return form
                        End Function)
@@ -67,6 +68,14 @@ Public NotInheritable Class App
     ''' <summary>The folder the main window's folder dialog will give.</summary>
     Public Shared Sub ChooseFolder(ByVal main As Form1, ByVal folder As String)
         Run(Sub() DirectCast(Field(main, "folderBrowserDialog1"), FolderBrowserDialog).SelectedPath = folder)
+    End Sub
+
+    ''' <summary>
+    ''' The version check loops while the agent refuses; when the test host ends, its thread is
+    ''' aborted, and with error details on, the abort would show a message box that nobody answers.
+    ''' </summary>
+    Public Shared Sub Quiet(ByVal form As Form1)
+        SetField(form, "ShowErrorDetails", False)
     End Sub
 
     Public Shared Sub Run(ByVal action As Action)

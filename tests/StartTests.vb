@@ -6,7 +6,7 @@ Public Class StartTests
         Dim main As Form1 = App.Main
         Dim watched As String = App.NewFolder()
         Dim ini As String = IO.Path.Combine(App.Folder, "server.ini")
-        IO.File.WriteAllText(ini, "[监控目录]" & vbCrLf & "ML=" & watched & "|" & vbCrLf & "[setup]" & vbCrLf & "protect=Enabled" & vbCrLf)
+        IO.File.WriteAllText(ini, "[监控目录]" & vbCrLf & "ML=" & watched & "|" & vbCrLf & "[setup]" & vbCrLf & "protect=Enabled" & vbCrLf & "[{4364}]" & vbCrLf & "{4392}={4402}" & vbCrLf)
         IO.File.WriteAllText(IO.Path.Combine(App.Folder, "log.ini"), "[过虑]" & vbCrLf & "a=.log" & vbCrLf & "[日志删除]" & vbCrLf & "a=0" & vbCrLf)
         IO.File.WriteAllText(IO.Path.Combine(App.Folder, "Docunment/服务器邮箱设置.ini"), "[发送信息]" & vbCrLf & "收件人=ops.admin@example.com" & vbCrLf & "邮件状态=1" & vbCrLf & "邮件每隔=45" & vbCrLf & "邮件方式=1" & vbCrLf)
         IO.File.WriteAllText(IO.Path.Combine(App.Folder, "MySkin.ini"), "SkinFile=3;StripType=7")
@@ -17,9 +17,15 @@ Public Class StartTests
             App.Invoke(application, "OnCreateMainForm")
             Assert.Same(main, App.Run(Function() GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase).GetProperty("MainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(application)))
 
-            Dim form As Form1 = App.Show(Function() New Form1())
+            Dim form As Form1 = App.Show(Function()
+                                             Dim made As New Form1()
+                                             App.Quiet(made)
+                                             Return made
+                                         End Function)
             Assert.Equal({watched}, App.Run(Function() form.ListBox监控目录.Items.Cast(Of String)().ToArray()))
             Assert.True(form.CheckBox改名保护.Checked)
+            Assert.True(form.CheckBox包含子目录.Checked)
+            Assert.False(form.CheckBox木马特征.Checked)
             Assert.Equal(".log", form.过虑列表no)
             Assert.False(form.日志删除)
             Assert.False(form.删除)
