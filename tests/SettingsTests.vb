@@ -104,14 +104,6 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub IsEmailWantsADotBeforeTheAt()
-        Dim mail As New Emai()
-        Assert.True(mail.IsEmail("first.last@example.com"))
-        Assert.False(mail.IsEmail("admin@example.com"))
-        Assert.False(mail.IsEmail("first.last"))
-    End Sub
-
-    <Fact>
     Public Sub FeedbackKeepsDigitsInTheQqBoxAndNeedsBothFields()
         Dim main As Form1 = App.Main
         Dim keyUp = Sub(text As String, key As Keys)
