@@ -168,10 +168,10 @@ Public Class Emai
         blnDot = False
         blnAt = False
         For iCount = 2 To Len(PString) - 1
-            If Mid(PString, iCount, 1) = "." Then
+            If Mid(PString, iCount, 1) = "." And blnAt = True Then
                 blnDot = True
             End If
-            If Mid(PString, iCount, 1) = "@" And blnDot = True Then
+            If Mid(PString, iCount, 1) = "@" Then
                 blnAt = True
             End If
         Next
