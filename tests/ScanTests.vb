@@ -5,10 +5,9 @@ Imports EncodingDetection
 Imports 剑儿服务器木马监控器
 
 Public Class ScanTests
-    Private Shared Function Scan(ByVal main As Form1, ByVal folder As String, ByVal types As String, ByVal find As String, ByVal replaceWith As String) As String()
+    Private Shared Function Scan(ByVal main As Form1, ByVal folder As String, ByVal find As String, ByVal replaceWith As String) As String()
         App.Run(Sub()
                     main.LB_查杀_目录.Items.Clear()
-                    main.TB_查杀_文件类型.Text = types
                     main.TB_查杀_木马内容.Text = find
                     main.TB_查杀_替换内容.Text = replaceWith
                     main.CB_查杀_替换木马.Checked = True
@@ -31,10 +30,12 @@ Public Class ScanTests
         File.WriteAllText(Path.Combine(folder, "a.asp"), "<%eval(request(""x""))%>")
         File.WriteAllText(Path.Combine(folder, "b.asp"), "clean")
         File.WriteAllText(Path.Combine(folder, "c.php"), "x")
+        File.WriteAllText(Path.Combine(folder, "f.dll"), "eval(request")
         File.WriteAllText(Path.Combine(folder, "sub", "d.php"), "EVAL(Request")
         File.WriteAllText(Path.Combine(folder, "e.htm"), "eval(request")
         File.WriteAllText(Path.Combine(folder, "big.asp"), "eval(request" & New String("x"c, 1048064))
-        Dim results As String() = Scan(main, folder, ".asp|.php|.htm", "", "")
+        ' The types box stays as shipped; the .dll beside them is not queued.
+        Dim results As String() = Scan(main, folder, "", "")
         Assert.Equal(4, results.Length)
         Assert.Contains("木马文件" & Path.Combine(folder, "a.asp"), results)
         Assert.Contains("木马文件" & Path.Combine(folder, "sub", "d.php"), results)
@@ -43,12 +44,12 @@ Public Class ScanTests
         Assert.Equal("发现木马2个", main.LB_查杀_发现木马.Text)
 
         ' Replacing rewrites the files holding the text; an empty replacement leaves them.
-        results = Scan(main, folder, ".php", "x", "")
-        Assert.Equal("x", File.ReadAllText(Path.Combine(folder, "c.php")))
-        results = Scan(main, folder, ".php", "x", "y")
-        Assert.Equal("y", File.ReadAllText(Path.Combine(folder, "c.php")))
+        results = Scan(main, folder, "clean", "")
+        Assert.Equal("clean", File.ReadAllText(Path.Combine(folder, "b.asp")))
+        results = Scan(main, folder, "clean", "fixed")
+        Assert.Equal("fixed", File.ReadAllText(Path.Combine(folder, "b.asp")))
         ' A replaced file is listed by its path alone.
-        Assert.Equal({Path.Combine(folder, "c.php"), "木马文件" & Path.Combine(folder, "sub", "d.php")}, results.OrderBy(Function(r) r, StringComparer.Ordinal).ToArray())
+        Assert.Equal({Path.Combine(folder, "b.asp"), "不是查杀的文件类型" & Path.Combine(folder, "big.asp"), "不是查杀的文件类型" & Path.Combine(folder, "e.htm"), "木马文件" & Path.Combine(folder, "a.asp"), "木马文件" & Path.Combine(folder, "sub", "d.php")}, results.OrderBy(Function(r) r, StringComparer.Ordinal).ToArray())
     End Sub
 
     <Fact>

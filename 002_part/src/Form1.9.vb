@@ -76,9 +76,10 @@ Partial Public Class Form1
             Dim diA() As DirectoryInfo
             Dim fiA() As FileInfo
             Dim array(3) As String
-            ' Types are separated by "|" and each gets a "*" in front. For example, ".asp|.php"
-            ' gives "*.asp" and "*.php". A file matching two patterns is queued twice.
-            Dim arraya() As String = Me.TB_查杀_文件类型.Text.Split("|")
+            ' Types are separated by ";" or "|", empty ones skipped, and each gets a "*" in front.
+            ' For example, "*.asp;*.php;" gives "**.asp" and "**.php". A file matching two
+            ' patterns is queued twice.
+            Dim arraya() As String = Me.TB_查杀_文件类型.Text.Split(New Char() {";"c, "|"c}, StringSplitOptions.RemoveEmptyEntries)
             For i2 As Integer = 0 To arraya.Length - 1
                 fiA = di.GetFiles("*" + arraya(i2).ToString)
                 For i As Integer = 0 To fiA.Length - 1
@@ -111,7 +112,7 @@ Partial Public Class Form1
             For Each d3 In di.GetDirectories()
                 FindFile(di.ToString() + "\" + d3.ToString())
             Next
-            array = Me.TB_查杀_文件类型.Text.Split("|")
+            array = Me.TB_查杀_文件类型.Text.Split(New Char() {";"c, "|"c}, StringSplitOptions.RemoveEmptyEntries)
             For i As Integer = 0 To array.Length - 1
                 For Each f1 In di.GetFiles("*" + array(i).ToString())
                     Me.LB_查杀_代查杀文件.Items.Add(dir1 + "\" + f1.ToString())
