@@ -18,9 +18,8 @@ Public Class ServiceTests
     <Fact>
     Public Sub WatchdogStartsTheMonitorFromItsFolderOnlyWhenAutoIsTrue()
         Dim ini As String = IO.Path.Combine(App.Folder, "server.ini")
+        ' Timer2 runs from OnStart only, so only these calls check.
         Dim service As New Service1()
-        ' The designer starts Timer2; OnStop stops it, so only these calls check.
-        App.Invoke(service, "OnStop")
         For Each monitor As Process In Monitors()
             monitor.Kill()
         Next

@@ -63,7 +63,7 @@ Public Class Service1
         '
         'Timer2
         '
-        Me.Timer2.Enabled = True
+        Me.Timer2.Enabled = False
         '
         'Service1
         '
@@ -160,6 +160,8 @@ Public Class Service1
 
                     P.StartInfo = sr
                     P.Start()
+                    ' The monitor runs on; only this process handle is let go.
+                    P.Dispose()
                 End If
             End If
 
