@@ -24,8 +24,9 @@ Namespace Data.OleDb
             End If
         End Sub
 
+        ' Like the provider's, Close on a connection that never opened does nothing.
         Public Sub Close()
-            Connection.Close()
+            If Connection IsNot Nothing Then Connection.Close()
         End Sub
     End Class
 

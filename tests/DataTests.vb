@@ -81,23 +81,27 @@ Public Class DataTests
                     main.TrustedListView.Items.Clear()
                     main.添加("(新建文件)", "/srv/www/a.asp", "")
                     main.添加("(新建文件)", "/srv/www/b.asp", "")
-                    main.TrustedListView.Items(0).Selected = True
+                    main.添加("(新建文件)", "/srv/www/c.asp", "")
                 End Sub)
-        App.Click(main.添加信任ToolStripMenuItem)
-        App.Run(Sub()
-                    main.TrustedListView.Items(0).Selected = False
-                    main.TrustedListView.Items(1).Selected = True
-                End Sub)
-        App.Click(main.添加信任ToolStripMenuItem)
-        Assert.Equal(2, accessdb.读取数据库("select * from 信任文件 where 类别='信任文件'").Rows.Count)
+        For row As Integer = 0 To 2
+            App.Run(Sub()
+                        main.TrustedListView.SelectedItems.Clear()
+                        main.TrustedListView.Items(row).Selected = True
+                    End Sub)
+            App.Click(main.添加信任ToolStripMenuItem)
+        Next
+        Assert.Equal(3, accessdb.读取数据库("select * from 信任文件 where 类别='信任文件'").Rows.Count)
 
         Dim dialog As 信任文件 = App.Show(Function() New 信任文件())
-        Assert.Equal({"/srv/www/a.asp", "/srv/www/b.asp"}, App.Run(Function() dialog.ListView_信任文件.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text).ToArray()))
-        App.Run(Sub() dialog.ListView_信任文件.Items(0).Selected = True)
+        Assert.Equal({"/srv/www/a.asp", "/srv/www/b.asp", "/srv/www/c.asp"}, App.Run(Function() dialog.ListView_信任文件.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text).ToArray()))
+        App.Run(Sub()
+                    dialog.ListView_信任文件.Items(0).Selected = True
+                    dialog.ListView_信任文件.Items(1).Selected = True
+                End Sub)
         App.Click(dialog.删除该信任ToolStripMenuItem)
         Assert.Equal(1, App.Run(Function() dialog.ListView_信任文件.Items.Count))
         App.Run(Sub() dialog.Close())
-        Assert.Equal({"/srv/www/b.asp"}, App.Run(Function() main.ListBox_信任文件.Items.Cast(Of Object)().Select(Function(i) CStr(i)).ToArray()))
+        Assert.Equal({"/srv/www/c.asp"}, App.Run(Function() main.ListBox_信任文件.Items.Cast(Of Object)().Select(Function(i) CStr(i)).ToArray()))
         accessdb.执行数据库("delete from 信任文件")
         App.Run(Sub()
                     main.ListBox_信任文件.Items.Clear()
@@ -126,6 +130,9 @@ Public Class DataTests
         App.Run(Sub() main.TabControl1.SelectedIndex = 1)
         Assert.Contains("2026-1-1.txt", App.Run(Function() main.ListBox日志列表.Items.Cast(Of String)().ToArray()))
         Assert.Equal({"/srv/recent.asp", "/srv/old-new.asp", "/srv/old-gone.asp"}, App.Run(Function() main.QuarantineListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text).ToArray()))
+        ' The query's SQL is hidden and fails here; the rows listed stay.
+        App.Click(main.Button_日志查看_确定)
+        Assert.Equal(3, App.Run(Function() main.QuarantineListView.Items.Count))
 
         Dim dialog As 删除日志 = App.Show(Function() New 删除日志())
         App.Shown()

@@ -64,8 +64,9 @@ Public Class 信任文件
         Try
             Dim id = Me.ListView_信任文件.SelectedItems(0).SubItems(0).Text
             If id <> "" Then
-                执行数据库("delete from trust where ID=" & CLng(id))
+                ' Every selected row leaves the table, as it leaves the list.
                 For Each item As ListViewItem In Me.ListView_信任文件.SelectedItems
+                    执行数据库("delete from trust where ID=" & CLng(item.Text))
                     Me.ListView_信任文件.Items.Remove(item)
                 Next
             End If

@@ -59,9 +59,9 @@ Public Class accessdb
         Return Str
     End Function
     Public Shared Function 读取数据库(ByVal sqlstr As String) As DataTable
+        Dim conn As New Data.OleDb.OleDbConnection
         Try
             Dim strBuilder As New StringBuilder
-            Dim conn As New Data.OleDb.OleDbConnection
             conn.ConnectionString = DB_CnStr()
             conn.Open()
             strBuilder.Append(sqlstr)
@@ -72,15 +72,16 @@ Public Class accessdb
             conn.Close()
             Return dt
         Catch ex As Exception
-            GoTo CloseDB
+            ' The caller gets the error, not an empty result; the connection is closed first.
+            conn.Close()
+            Throw
         End Try
-CloseDB:
     End Function
 
     Public Shared Function 执行数据库(ByVal sqlstr As String) As Boolean
+        Dim conn As New Data.OleDb.OleDbConnection
         Try
             Dim strBuilder As New StringBuilder
-            Dim conn As New Data.OleDb.OleDbConnection
             conn.ConnectionString = DB_CnStr()
             conn.Open()
             Dim strSql As New StringBuilder
@@ -90,6 +91,7 @@ CloseDB:
             conn.Close()
             Return True
         Catch ex As Exception
+            conn.Close()
             GoTo CloseDB
         End Try
 CloseDB:
