@@ -57,6 +57,12 @@ Public Class MonitoringTests
                     main.特征码 = "eval(request"
                 End Sub)
         App.Tick(main.CheckBox改名保护, True)
+        ' With trojan mail on, a hit holds further mail back until Timer木马特征 ticks.
+        App.Run(Sub()
+                    main.CheckBox木马特征.Checked = True
+                    main.收件人 = "ops.admin@example.com"
+                    main.Timer木马特征.Interval = 2000
+                End Sub)
         Watch(main, folder)
         Dim file As String = Path.Combine(folder, "shell.aspx")
         IO.File.WriteAllText(file, "<%eval(request(""a""))%>")
@@ -64,8 +70,15 @@ Public Class MonitoringTests
         Assert.Equal(Color.Red, App.Run(Function() main.TrustedListView.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "(asp木马)").BackColor))
         Assert.True(App.WaitFor(Function() Not IO.File.Exists(file)))
         Assert.NotEmpty(Directory.GetFiles(folder, "shell.aspx.*..改名保护"))
+        Assert.True(App.WaitFor(Function() main.Timer木马特征.Enabled))
+        Assert.True(App.WaitFor(Function() Not main.Timer木马特征.Enabled))
         App.Tick(main.CheckBox改名保护, False)
         App.Click(main.Button停止监控)
+        App.Run(Sub()
+                    main.CheckBox木马特征.Checked = False
+                    main.收件人 = ""
+                    main.Timer木马特征.Interval = 600000
+                End Sub)
     End Sub
 
     <Fact>
@@ -76,16 +89,26 @@ Public Class MonitoringTests
         IO.File.WriteAllText(Path.Combine(folder, "a.asp"), "clean")
         IO.File.WriteAllText(Path.Combine(folder, "b.ASPX"), "x EVAL(request y")
         IO.File.WriteAllText(Path.Combine(folder, "c.html"), "eval(request")
+        IO.File.WriteAllText(Path.Combine(folder, "d.asa"), "eval(request")
         App.Run(Sub()
                     main.TrustedListView.Items.Clear()
-                    main.木马监控后缀 = "|.asp|"
+                    main.木马监控后缀 = "|.asp|.asa"
                     main.特征码 = "eval(request"
                     main.过虑列表 = "web|Regedit.exe"
                     main.过虑列表no = ".log"
+                    main.ListBox过虑后缀.Items.Add(".ASA")
                 End Sub)
         created("a.asp")
         created("b.ASPX")
         created("c.html")
+        ' An extension in the excluded-suffix list is not scanned, whichever event brings it.
+        created("d.asa")
+        App.Run(Sub()
+                    main.修改文件(Nothing, New FileSystemEventArgs(WatcherChangeTypes.Changed, folder, "d.asa"))
+                    main.修改文件(Nothing, New FileSystemEventArgs(WatcherChangeTypes.Changed, folder, "d.asa"))
+                    main.更名文件(Nothing, New RenamedEventArgs(WatcherChangeTypes.Renamed, folder, "d.asa", "old.asa"))
+                    main.ListBox过虑后缀.Items.Clear()
+                End Sub)
         created("web.log")
         created("web.txt")
         created("Regedit.exe")

@@ -179,16 +179,15 @@ Partial Public Class Form1
             ' A signature hit is logged only under 日志特征码; the per-action flags below apply only to
             ' events without a signature.
             If 木马特征.ToString <> "" And 日志特征码 = True Then '特征码
-                ' Rows are written only once _currentPath is non-empty, and it is first set at the
-                ' end of this method, so the first event since startup is listed but not logged.
-                If _currentPath <> "" Then
+                ' Rows are written for an event with a path, the first one since startup too.
+                If filePath <> "" Then
                     accessdb.执行数据库("insert into [ASC] (Action,Type,Path,time,time2)  select '" & actionCode & "','" & typeFlag & "','" & filePath & "','" & eventTime & MemoryHelper.DecodeString(3226))
 
                 End If
 
             ElseIf 木马特征.ToString = "" Then
                 If a1 = "Created" And 日志添加 = True Then
-                    If _currentPath <> "" Then
+                    If filePath <> "" Then
                         accessdb.执行数据库("insert into [ASC] (Action,Type,Path,time,time2)  select '" & actionCode & "','" & typeFlag & "','" & filePath & "','" & eventTime & MemoryHelper.DecodeString(3340))
 
 
@@ -196,7 +195,7 @@ Partial Public Class Form1
                 End If
 
                 If a1 = "Deleted" And 日志删除 = True Then
-                    If _currentPath <> "" Then
+                    If filePath <> "" Then
                         accessdb.执行数据库("insert into [ASC] (Action,Type,Path,time,time2)  select '" & actionCode & "','" & typeFlag & "','" & filePath & "','" & eventTime & MemoryHelper.DecodeString(3454))
 
 
@@ -205,7 +204,7 @@ Partial Public Class Form1
 
 
                 If a1 = "Changed" And 日志改变 = True Then
-                    If _currentPath <> "" Then
+                    If filePath <> "" Then
                         accessdb.执行数据库("insert into [ASC] (Action,Type,Path,time,time2)  select '" & actionCode & "','" & typeFlag & "','" & filePath & "','" & eventTime & MemoryHelper.DecodeString(3568))
 
 
@@ -213,7 +212,7 @@ Partial Public Class Form1
                 End If
 
                 If a1 = "Renamed" And 日志更名 = True Then
-                    If _currentPath <> "" Then
+                    If filePath <> "" Then
                         accessdb.执行数据库("insert into [ASC] (Action,Type,Path,time,time2)  select '" & actionCode & "','" & typeFlag & "','" & filePath & "','" & eventTime & MemoryHelper.DecodeString(3682))
 
 

@@ -221,7 +221,7 @@ Partial Public Class Form1
                     For i As Integer = 0 To suffixes.Length - 1
                         ' Suffixes match case-insensitively as substrings of the extension; empty
                         ' entries are skipped because they would match any extension.
-                        If oaa.ToLower.Contains(suffixes(i).ToString.ToLower) And Not suffixes(i).ToString = "" And Not ListBox过虑后缀.Items.ToString.ToLower.Contains(oaa.ToLower) Then
+                        If oaa.ToLower.Contains(suffixes(i).ToString.ToLower) And Not suffixes(i).ToString = "" And Not String.Join("|", ListBox过虑后缀.Items.Cast(Of Object)).ToLower.Contains(oaa.ToLower) Then
                             Extension = DecodeString(10240)
                             Exit For
                         End If
@@ -250,8 +250,9 @@ Partial Public Class Form1
                             NotifyIcon1.ShowBalloonTip(2000)
                             jkj = DecodeString(10308)
                             添加(DecodeString(10316), path, jkj)
-                            ' Timer1 clears sw and disables itself on its next tick.
-                            Timer1.Enabled = True
+                            ' Timer1 clears sw and disables itself on its next tick. This handler runs
+                            ' on a watcher thread, so the forms timers are started on the window's.
+                            Me.BeginInvoke(Sub() Timer1.Enabled = True)
                             sw = 1
                             If CheckBox改名保护.Checked Then
                                 File.Move(path, path & DecodeString(10324) & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & DecodeString(10336))
@@ -262,7 +263,7 @@ Partial Public Class Form1
                             If CheckBox木马特征.Checked And Not 收件人.ToString = "" And Timer木马特征.Enabled = False Then
                                 Dim sendThread As New Thread(AddressOf 发送邮件)
                                 sendThread.Start()
-                                Timer木马特征.Enabled = True
+                                Me.BeginInvoke(Sub() Timer木马特征.Enabled = True)
                             End If
                             ' An infected file is reported once and skips the ordinary rename
                             ' entry.
@@ -293,7 +294,7 @@ Partial Public Class Form1
                     If Not dfj(aa).ToString = "" Then
                         If ByVale.FullPath.ToLower.Contains(dfj(aa).ToString.ToLower) Then
                             添加(DecodeString(10372), ByVale.OldFullPath & DecodeString(10380) & ByVale.FullPath.ToString, jkj)
-                            Timer1.Enabled = True
+                            Me.BeginInvoke(Sub() Timer1.Enabled = True)
                             sw = 1
                             Return
                         End If
@@ -301,7 +302,7 @@ Partial Public Class Form1
                 Next
             Else
                 添加(DecodeString(10390), ByVale.OldFullPath & DecodeString(10398) & ByVale.FullPath.ToString, jkj)
-                Timer1.Enabled = True
+                Me.BeginInvoke(Sub() Timer1.Enabled = True)
                 sw = 1
                 Return
             End If

@@ -34,7 +34,7 @@ Partial Public Class Form1
                         ' A blank entry is skipped because Contains("") is always true. A trailing
                         ' "|" in 木马监控后缀 yields one. The extension is matched by substring, so an
                         ' entry of "asp" also matches ".aspx".
-                        Dim c = kzm.ToLower.Contains(fck(itl).ToLower.ToString) And fck(itl).ToString <> "" And ListBox过虑后缀.Items.ToString.ToLower.Contains(kzm.ToLower) = False
+                        Dim c = kzm.ToLower.Contains(fck(itl).ToLower.ToString) And fck(itl).ToString <> "" And String.Join("|", ListBox过虑后缀.Items.Cast(Of Object)).ToLower.Contains(kzm.ToLower) = False
                         If c Then
                             kk = "ok"
                             Exit For
@@ -68,7 +68,9 @@ Partial Public Class Form1
                             NotifyIcon1.ShowBalloonTip(1000)
                             btfc = "检测到ASP木马#drop"
                             添加("(asp木马)", tjdz, btfc)
-                            Timer1.Enabled = True
+                            ' The watcher calls this on its own thread; the forms timers are started
+                            ' on the window's thread, where they tick.
+                            Me.BeginInvoke(Sub() Timer1.Enabled = True)
                             sw = 1
                             If CheckBox改名保护.Checked = True Then
                                 ' The suffix joins the year, hour, minute, second and millisecond
@@ -86,7 +88,7 @@ Partial Public Class Form1
                                 ' the mail server.
                                 Dim process As New Threading.Thread(AddressOf 发送邮件)
                                 process.Start()
-                                Timer木马特征.Enabled = True
+                                Me.BeginInvoke(Sub() Timer木马特征.Enabled = True)
                             End If
                             ' A detected file is logged once here and never reaches the path
                             ' filters below.
@@ -117,11 +119,11 @@ Partial Public Class Form1
                 For i As Integer = 0 To lb.Length - 1
                     If lb(i).ToString <> "" Then
                         If ByVale.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
-                            ' Paths containing these two names are never logged here.
-                            If ByVale.FullPath.Contains("Regedit.exe") = True Or ByVale.FullPath.Contains("D0.exe") = True Then
+                            ' Paths containing these two names, in any case, are never logged here.
+                            If ByVale.FullPath.ToLower.Contains("regedit.exe") = True Or ByVale.FullPath.ToLower.Contains("d0.exe") = True Then
                             Else
                                 添加("(剑儿木马)", ByVale.FullPath.ToString, btfc)
-                                Timer1.Enabled = True
+                                Me.BeginInvoke(Sub() Timer1.Enabled = True)
                                 sw = 1
                                 Exit Sub
                             End If
@@ -130,7 +132,7 @@ Partial Public Class Form1
                 Next
             Else
                 添加("(新建文件)", ByVale.FullPath.ToString, btfc)
-                Timer1.Enabled = True
+                Me.BeginInvoke(Sub() Timer1.Enabled = True)
                 sw = 1
             End If
         Catch ex As Exception
@@ -165,7 +167,7 @@ Partial Public Class Form1
                         Dim fck() As String
                         fck = 木马监控后缀.Split("|")
                         For itl As Integer = 0 To fck.Length - 1
-                            Dim c = kzm.ToLower.Contains(fck(itl).ToLower.ToString) And fck(itl).ToString <> "" And ListBox过虑后缀.Items.ToString.ToLower.Contains(kzm.ToLower) = False
+                            Dim c = kzm.ToLower.Contains(fck(itl).ToLower.ToString) And fck(itl).ToString <> "" And String.Join("|", ListBox过虑后缀.Items.Cast(Of Object)).ToLower.Contains(kzm.ToLower) = False
                             If c Then
                                 kk = "ok"
                                 Exit For
@@ -195,7 +197,7 @@ Partial Public Class Form1
                                 NotifyIcon1.ShowBalloonTip(2000)
                                 btfc = "检测到ASP木马#drop"
                                 添加("(asp木马)", tjbh, btfc)
-                                Timer1.Enabled = True
+                                Me.BeginInvoke(Sub() Timer1.Enabled = True)
                                 sw = 1
                                 If CheckBox改名保护.Checked = True Then
                                     System.IO.File.Move(tjbh, tjbh & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护")
@@ -205,7 +207,7 @@ Partial Public Class Form1
                                 If CheckBox木马特征.Checked = True And 收件人.ToString <> "" And Timer木马特征.Enabled = False Then
                                     Dim process As New Threading.Thread(AddressOf 发送邮件)
                                     process.Start()
-                                    Timer木马特征.Enabled = True
+                                    Me.BeginInvoke(Sub() Timer木马特征.Enabled = True)
                                 End If
                                 Exit Sub
                             End If
@@ -231,7 +233,7 @@ Partial Public Class Form1
                         If lb(i).ToString <> "" Then
                             If ByVale.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
                                 添加("(剑儿木马)", tjbh, btfc)
-                                Timer1.Enabled = True
+                                Me.BeginInvoke(Sub() Timer1.Enabled = True)
                                 sw = 1
                                 Exit Sub
                             End If
@@ -240,7 +242,7 @@ Partial Public Class Form1
                     Next
                 Else
                     添加("(修改文件)", tjbh, btfc)
-                    Timer1.Enabled = True
+                    Me.BeginInvoke(Sub() Timer1.Enabled = True)
                     sw = 1
                 End If
             End If
@@ -270,7 +272,7 @@ Partial Public Class Form1
                     If lb(i).ToString <> "" Then
                         If ByVale.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
                             添加("(删除文件)", ByVale.FullPath.ToString, "")
-                            Timer1.Enabled = True
+                            Me.BeginInvoke(Sub() Timer1.Enabled = True)
                             sw = 1
                             Exit Sub
                         End If
@@ -278,7 +280,7 @@ Partial Public Class Form1
                 Next
             Else
                 添加("(删除文件)", ByVale.FullPath.ToString, "")
-                Timer1.Enabled = True
+                Me.BeginInvoke(Sub() Timer1.Enabled = True)
                 sw = 1
             End If
         Catch ex As Exception

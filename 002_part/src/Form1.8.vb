@@ -81,12 +81,13 @@ Partial Public Class Form1
         Try
             If _cpuPercent <> TrustedListView.Items.Count Then
                 If SmtpUrl.ToString <> "" And smtpPort.ToString <> "" And mailuser.ToString <> "" And maipass.ToString <> "" And _activationCode = dtseri And 注册 <> "试用版" Then
+                    ' The count is taken as reported only when the mail goes out, at the set minute.
                     If Now.Hour = CInt(邮件时) And Now.Minute = CInt(邮件分) Then
                         发送邮件()
                         Timer每天时间.Enabled = False
+                        _cpuPercent = TrustedListView.Items.Count
                     End If
                 End If
-                _cpuPercent = TrustedListView.Items.Count
             End If
         Catch ex As Exception
             '异常处理
@@ -181,7 +182,8 @@ Partial Public Class Form1
 
     Private Sub Timer木马特征_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer木马特征.Tick
         Try
-            Me.Timer木马特征.Enabled = True
+            ' The hold on trojan mail ends: the next hit mails again.
+            Me.Timer木马特征.Enabled = False
 
 
         Catch ex As Exception
@@ -235,7 +237,7 @@ Partial Public Class Form1
             End If
             filePath = addr.Replace("[可删除]", "")
             linkpath = Mid(filePath, 1, InStrRev(filePath, "\"))
-            Process.Start("explorer.exe", linkpath)
+            Process.Start("explorer.exe", """" & linkpath & """")
         Catch ex As Exception
             '异常处理
         End Try
