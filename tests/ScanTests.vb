@@ -34,6 +34,17 @@ Public Class ScanTests
         File.WriteAllText(Path.Combine(folder, "sub", "d.php"), "EVAL(Request")
         File.WriteAllText(Path.Combine(folder, "e.htm"), "eval(request")
         File.WriteAllText(Path.Combine(folder, "big.asp"), "eval(request" & New String("x"c, 1048064))
+        ' Stopped before the scan thread starts, the run scans nothing.
+        App.Run(Sub() main.LB_查杀_结果.Items.Clear())
+        App.ChooseFolder(main, folder)
+        App.Click(main.BT_查杀_添加目录)
+        App.Click(main.BT_查杀_开始查杀)
+        App.Click(main.BT_查杀_开始查杀)
+        Threading.Thread.Sleep(3000)
+        Assert.Equal("开始查杀", main.BT_查杀_开始查杀.Text)
+        Assert.Empty(App.Run(Function() main.LB_查杀_结果.Items.Cast(Of String)().ToArray()))
+        ' A queued file that cannot be read is passed over and the scan goes on.
+        Process.Start("ln", "-s " & Path.Combine(folder, "missing") & " " & Path.Combine(folder, "0dead.asp")).WaitForExit()
         ' The types box stays as shipped; the .dll beside them is not queued.
         Dim results As String() = Scan(main, folder, "", "")
         Assert.Equal(4, results.Length)
@@ -42,6 +53,13 @@ Public Class ScanTests
         Assert.Contains("不是查杀的文件类型" & Path.Combine(folder, "big.asp"), results)
         Assert.Contains("不是查杀的文件类型" & Path.Combine(folder, "e.htm"), results)
         Assert.Equal("发现木马2个", main.LB_查杀_发现木马.Text)
+        ' A hit's menu views the file itself.
+        Dim seen As String = Nothing
+        App.Inspect = Sub(dialog) If TypeOf dialog Is 查看内容 Then seen = DirectCast(dialog, 查看内容).TextBox内容.Text
+        App.Run(Sub() main.LB_查杀_结果.SelectedItem = "木马文件" & Path.Combine(folder, "a.asp"))
+        App.Click(main.TSM_查杀_查看内容右键)
+        App.Inspect = Nothing
+        Assert.Equal("<%eval(request(""x""))%>", seen)
 
         ' Replacing rewrites the files holding the text; an empty replacement leaves them.
         results = Scan(main, folder, "clean", "")

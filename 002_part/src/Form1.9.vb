@@ -18,6 +18,7 @@ Partial Public Class Form1
             End If
 
             _iisRestartMinute = 0
+            _filesScanned = 0
 
             ' The button caption doubles as the running or stopped state.
             If Me.BT_查杀_开始查杀.Text = "开始查杀" Then
@@ -44,8 +45,11 @@ Partial Public Class Form1
             Else
                 Me.PB_查杀_查杀放大镜.Visible = False
                 Me.BT_查杀_开始查杀.Text = "开始查杀"
+                ' Stopped before the timer has started the scan thread, there is none yet, and the
+                ' timer must not start one afterwards.
+                Me.Timer开始查杀木马.Enabled = False
                 '停止线程
-                _fileScanThread.Abort()
+                If _fileScanThread IsNot Nothing Then _fileScanThread.Abort()
                 _scanDirectoryThread.Abort()
             End If
         Catch ex As Exception
@@ -84,7 +88,8 @@ Partial Public Class Form1
                 fiA = di.GetFiles("*" + arraya(i2).ToString)
                 For i As Integer = 0 To fiA.Length - 1
                     fi = fiA(i)
-                    Me.LB_查杀_代查杀文件.Items.Add(fi.FullName)
+                    ' The scan thread takes items from this list, so both change it on the window's thread.
+                    Me.Invoke(Sub() Me.LB_查杀_代查杀文件.Items.Add(fi.FullName))
                     Thread.Sleep(100)
                 Next
             Next
@@ -115,7 +120,7 @@ Partial Public Class Form1
             array = Me.TB_查杀_文件类型.Text.Split(New Char() {";"c, "|"c}, StringSplitOptions.RemoveEmptyEntries)
             For i As Integer = 0 To array.Length - 1
                 For Each f1 In di.GetFiles("*" + array(i).ToString())
-                    Me.LB_查杀_代查杀文件.Items.Add(dir1 + "\" + f1.ToString())
+                    Me.Invoke(Sub() Me.LB_查杀_代查杀文件.Items.Add(dir1 + "\" + f1.ToString()))
                     Thread.Sleep(100)
                 Next
                 Thread.Sleep(200)
@@ -142,85 +147,90 @@ Partial Public Class Form1
                 ' The loop ends as soon as the queue is empty, whether or not the directory walk
                 ' is still adding files.
                 If Me.LB_查杀_代查杀文件.Items.Count = 0 Then Exit Do
-                第一网址 = Me.TB_查杀_木马内容.Text
-                第二网址 = Me.TB_查杀_替换内容.Text
-                文件内容 = ""
-                ' The maximum is the files still queued plus the files already scanned, so the bar
-                ' keeps stretching while the directory thread adds more. For example, 30 queued
-                ' and 10 scanned gives 40.
-                Me.PB_查杀_进度.Maximum = Me.LB_查杀_代查杀文件.Items.Count + Me._filesScanned
-                ' The count goes up before any check, so skipped files count too. The bar value is
-                ' set only for files that were read.
-                _filesScanned = _filesScanned + 1
-                路径目录 = Me.LB_查杀_代查杀文件.Items.Item(0).ToString()
-                扩展名 = Path.GetExtension(路径目录)
-                路径 = My.Computer.FileSystem.GetFileInfo(路径目录)
-                ' Only files whose size rounds to under 1024 KB are read, and extensions
-                ' containing htm or txt are skipped. For example, 1,048,000 bytes / 1024 = 1023.4
-                ' passes, but 1,048,064 / 1024 = 1023.5 rounds to 1024 and is skipped. The html
-                ' test adds nothing because any extension containing html also contains htm.
-                If CInt(路径.Length / 1024) < 1024 And _
-                    扩展名.ToString.ToLower.Contains("htm") = False And _
-                    扩展名.ToString.ToLower.Contains("txt") = False And _
-                    扩展名.ToString.ToLower.Contains("html") = False Then
-                    编码 = EncodingDetection.SystemHelpers.DetectFileEncoding(路径目录)
-                    If 编码 Is Nothing Then 编码 = System.Text.Encoding.Default
-                    Me.LB_查杀_状况.Text = "正在查杀的木马文件" + 路径目录
-                    文件内容 = My.Computer.FileSystem.ReadAllText(路径目录, 编码)
-                    第一网址 = 第一网址
-                    第二网址 = 第二网址
-                    木马文件 = 0
-                    ' Text is replaced only when the search text is non-blank and replacing is
-                    ' ticked.
-                    If Me.TB_查杀_木马内容.Text.Trim() <> "" And Me.CB_查杀_替换木马.Checked = True Then
-                        If InStr(文件内容, Me.TB_查杀_木马内容.Text) <> 0 Then
-                            ' The file is rewritten only when the replacement text is non-empty.
-                            ' It is written back in the same encoding it was read with.
-                            If Me.CB_查杀_替换木马.Checked = True And 第二网址.ToString() <> "" Then
-                                文件内容 = 文件内容.Replace(Me.TB_查杀_木马内容.Text, Me.TB_查杀_替换内容.Text)
-                                My.Computer.FileSystem.WriteAllText(路径目录, 文件内容, False, 编码)
-                                木马文件 = 1
+                Try
+                    第一网址 = Me.TB_查杀_木马内容.Text
+                    第二网址 = Me.TB_查杀_替换内容.Text
+                    文件内容 = ""
+                    ' The maximum is the files still queued plus the files already scanned, so the bar
+                    ' keeps stretching while the directory thread adds more. For example, 30 queued
+                    ' and 10 scanned gives 40.
+                    Me.PB_查杀_进度.Maximum = Me.LB_查杀_代查杀文件.Items.Count + Me._filesScanned
+                    ' The count goes up before any check, so skipped files count too. The bar value is
+                    ' set only for files that were read.
+                    _filesScanned = _filesScanned + 1
+                    路径目录 = Me.LB_查杀_代查杀文件.Items.Item(0).ToString()
+                    扩展名 = Path.GetExtension(路径目录)
+                    路径 = My.Computer.FileSystem.GetFileInfo(路径目录)
+                    ' Only files whose size rounds to under 1024 KB are read, and extensions
+                    ' containing htm or txt are skipped. For example, 1,048,000 bytes / 1024 = 1023.4
+                    ' passes, but 1,048,064 / 1024 = 1023.5 rounds to 1024 and is skipped. The html
+                    ' test adds nothing because any extension containing html also contains htm.
+                    If CInt(路径.Length / 1024) < 1024 And _
+                        扩展名.ToString.ToLower.Contains("htm") = False And _
+                        扩展名.ToString.ToLower.Contains("txt") = False And _
+                        扩展名.ToString.ToLower.Contains("html") = False Then
+                        编码 = EncodingDetection.SystemHelpers.DetectFileEncoding(路径目录)
+                        If 编码 Is Nothing Then 编码 = System.Text.Encoding.Default
+                        Me.LB_查杀_状况.Text = "正在查杀的木马文件" + 路径目录
+                        文件内容 = My.Computer.FileSystem.ReadAllText(路径目录, 编码)
+                        第一网址 = 第一网址
+                        第二网址 = 第二网址
+                        木马文件 = 0
+                        ' Text is replaced only when the search text is non-blank and replacing is
+                        ' ticked.
+                        If Me.TB_查杀_木马内容.Text.Trim() <> "" And Me.CB_查杀_替换木马.Checked = True Then
+                            If InStr(文件内容, Me.TB_查杀_木马内容.Text) <> 0 Then
+                                ' The file is rewritten only when the replacement text is non-empty.
+                                ' It is written back in the same encoding it was read with.
+                                If Me.CB_查杀_替换木马.Checked = True And 第二网址.ToString() <> "" Then
+                                    文件内容 = 文件内容.Replace(Me.TB_查杀_木马内容.Text, Me.TB_查杀_替换内容.Text)
+                                    My.Computer.FileSystem.WriteAllText(路径目录, 文件内容, False, 编码)
+                                    木马文件 = 1
+                                End If
                             End If
                         End If
-                    End If
-                    替换木马后面加上的内容 = "木马文件"
-                    ' The signature search runs only for files not already replaced, and only when
-                    ' searching is ticked.
-                    If 木马文件 = 0 And Me.CB_查杀_查找木马.Checked = True Then
-                        If EncodingDetection.SystemHelpers.FindFirstMatchingKeyword(文件内容, 特征码).ToString() <> "" Then
-                            木马文件 = 1
+                        替换木马后面加上的内容 = "木马文件"
+                        ' The signature search runs only for files not already replaced, and only when
+                        ' searching is ticked.
+                        If 木马文件 = 0 And Me.CB_查杀_查找木马.Checked = True Then
+                            If EncodingDetection.SystemHelpers.FindFirstMatchingKeyword(文件内容, 特征码).ToString() <> "" Then
+                                木马文件 = 1
+                            Else
+                                替换木马后面加上的内容 = ""
+                            End If
                         Else
                             替换木马后面加上的内容 = ""
                         End If
+                        If 木马文件 > 0 Then
+                            Me.LB_查杀_结果.Items.Add(替换木马后面加上的内容 + 路径目录)
+                            ' This counter holds the hits found in this run. It is reset each time the
+                            ' start button is clicked.
+                            _iisRestartMinute = _iisRestartMinute + 1
+                            Me.LB_查杀_发现木马.Visible = True
+                            Me.LB_查杀_发现木马.Text = "发现木马" & _iisRestartMinute & "个"
+                        End If
+                        Me.PB_查杀_进度.Value = Me._filesScanned
+                        Me.LB_查杀_等待查杀.Text = "共" & Me.LB_查杀_代查杀文件.Items.Count & "需要查杀，已查杀" & Me._filesScanned & "个"
+                        ' The queue is worked from the front. Item 0 must be removed after each pass,
+                        ' or the same file is handled forever.
+                        Me.Invoke(Sub() Me.LB_查杀_代查杀文件.Items.Remove(Me.LB_查杀_代查杀文件.Items(0)))
                     Else
-                        替换木马后面加上的内容 = ""
+                        Me.LB_查杀_结果.Items.Add("不是查杀的文件类型" + 路径目录)
+                        Me.Invoke(Sub() Me.LB_查杀_代查杀文件.Items.Remove(Me.LB_查杀_代查杀文件.Items(0)))
                     End If
-                    If 木马文件 > 0 Then
-                        Me.LB_查杀_结果.Items.Add(替换木马后面加上的内容 + 路径目录)
-                        ' This counter holds the hits found in this run. It is reset each time the
-                        ' start button is clicked.
-                        _iisRestartMinute = _iisRestartMinute + 1
-                        Me.LB_查杀_发现木马.Visible = True
-                        Me.LB_查杀_发现木马.Text = "发现木马" & _iisRestartMinute & "个"
-                    End If
-                    Me.PB_查杀_进度.Value = Me._filesScanned
-                    Me.LB_查杀_等待查杀.Text = "共" & Me.LB_查杀_代查杀文件.Items.Count & "需要查杀，已查杀" & Me._filesScanned & "个"
-                    ' The queue is worked from the front. Item 0 must be removed after each pass,
-                    ' or the same file is handled forever.
-                    Me.LB_查杀_代查杀文件.Items.Remove(Me.LB_查杀_代查杀文件.Items(0))
-                Else
-                    Me.LB_查杀_结果.Items.Add("不是查杀的文件类型" + 路径目录)
-                    Me.LB_查杀_代查杀文件.Items.Remove(Me.LB_查杀_代查杀文件.Items(0))
-                End If
+                Catch ex As Exception
+                    ' A file that cannot be read leaves the queue, and the scan goes on.
+                    Me.Invoke(Sub() Me.LB_查杀_代查杀文件.Items.Remove(Me.LB_查杀_代查杀文件.Items(0)))
+                End Try
                 Thread.Sleep(500)
             Loop
             Me.LB_查杀_状况.Text = "共查杀到" & _iisRestartMinute & "个木马文件！您可自行在要木马的目录中查找被我改的文件！"
             Me.PB_查杀_查杀放大镜.Visible = False
             Me.BT_查杀_开始查杀.Text = "开始查杀"
-            Me.LB_查杀_代查杀文件.Items.Clear()
-            '停止线程
-            _fileScanThread.Abort()
+            Me.Invoke(Sub() Me.LB_查杀_代查杀文件.Items.Clear())
+            '停止线程: the directory walk first, as this thread's own Abort ends it here
             _scanDirectoryThread.Abort()
+            _fileScanThread.Abort()
         Catch ex As Exception
         End Try
     End Sub
@@ -234,7 +244,7 @@ Partial Public Class Form1
             If 路径.LastIndexOf("→") > 0 Then
                 Dim 路径Array() As String = 路径.Split("→") : 路径 = 路径Array(1)
             End If
-            路径地址 = 路径.Replace("替换剑儿木马文件", "")
+            路径地址 = 路径.Replace("木马文件", "")
             Dim 表单查看内容 As New 查看内容()
             表单查看内容.路径地址 = 路径地址
             表单查看内容.ShowDialog()
@@ -249,7 +259,7 @@ Partial Public Class Form1
             If 路径.LastIndexOf("→") > 0 Then
                 Dim 路径Array() As String = 路径.Split("→") : 路径 = 路径Array(1)
             End If
-            路径地址 = 路径.Replace("替换剑儿木马文件", "")
+            路径地址 = 路径.Replace("木马文件", "")
             ' This keeps everything up to the last backslash. For example, "C:\site\a.asp" opens
             ' "C:\site\".
             System.Diagnostics.Process.Start(Mid(路径地址, 1, InStrRev(路径地址, "\")))
