@@ -21,7 +21,12 @@ Public Class ToolsTests
     Public Sub ToolsTabLoadsItsSettingsShowsMemoryAndTheDiskSerialAndSavesEachSwitch()
         Dim main As Form1 = App.Main
         Try
+            ' A missing settings file is made with a bare [Data]; on the next visit the rest still loads.
+            IO.File.Delete(IO.Path.Combine(App.Folder, "data/config/iisautorestart.ini"))
             SelectToolsTab(main)
+            App.Run(Sub() main.CheckBox_关闭WscriptShell.Checked = True)
+            SelectToolsTab(main)
+            Assert.False(main.CheckBox_关闭WscriptShell.Checked)
             Assert.False(main.CheckBox_其它安全工具_定时重启iis.Checked)
             Assert.True(App.WaitFor(Function() App.Run(Function() main.Label内存管理.Text).StartsWith("内存管理 使用情况:")))
             Assert.Matches("^\d+MB-\d+MB$", main.Label内存管理.Text.Substring("内存管理 使用情况:".Length))
@@ -59,6 +64,9 @@ Public Class ToolsTests
             App.Run(Sub() main.ComboBox_软件皮肤.SelectedIndex = 2)
             Assert.Equal("SkinFile=2;StripType=7", IO.File.ReadAllText(IO.Path.Combine(App.Folder, "MySkin.ini")))
             Assert.Equal("SkinFile=2;StripType=7", main.SkinEngine1.SkinFile)
+
+            ' The switches' commands run in cmd.exe; one with much output still ends.
+            Assert.True(Task.Run(Sub() EncodingDetection.SystemHelpers.RunCommand("seq 1 200000")).Wait(30000))
         Finally
             For Each file As String In {"iisautorestart.ini", "TimingRestart.ini", "WscriptShell.ini", "防木马.ini"}
                 App.RestoreShipped("data/config/" & file)
@@ -107,7 +115,14 @@ Public Class ToolsTests
             If key.GetValue("SynAttackProtect") IsNot Nothing Then key.DeleteValue("SynAttackProtect")
         End Using
         Try
+            ' Without the key the setting is neither applied nor saved, and the user is told.
+            Registry.LocalMachine.DeleteSubKeyTree(Tcpip)
             App.Shown()
+            App.Tick(main.CheckBox防止SYN洪水攻击, True)
+            Assert.StartsWith("设置失败", App.Shown())
+            Assert.Equal("False", Config(main, "SynResist.ini", "enable"))
+            Registry.LocalMachine.CreateSubKey(Tcpip).Close()
+
             App.Tick(main.CheckBox防止SYN洪水攻击, True)
             Assert.Equal("注册表防止SYN洪水攻击已经被拨正！", App.Shown())
             Assert.Equal(1, Registry.LocalMachine.OpenSubKey(Tcpip).GetValue("SynAttackProtect"))
@@ -122,7 +137,13 @@ Public Class ToolsTests
             App.Run(Sub() main.TextBox_其它安全工具_3389端口.Text = "")
             App.Click(main.Button_其它安全工具_确定修改3389)
             Assert.Equal(3390, Registry.LocalMachine.OpenSubKey(RdpTcp).GetValue("PortNumber"))
+            App.Shown()
+            App.Run(Sub() main.TextBox_其它安全工具_3389端口.Text = "65536")
+            App.Click(main.Button_其它安全工具_确定修改3389)
+            Assert.Equal("请输入1-65535之间的端口号！", App.Shown())
+            Assert.Equal(3390, Registry.LocalMachine.OpenSubKey(Tds).GetValue("PortNumber"))
         Finally
+            Registry.LocalMachine.CreateSubKey(Tcpip).Close()
             App.RestoreShipped("data/config/SynResist.ini")
             setPort(3389)
         End Try

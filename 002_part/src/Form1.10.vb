@@ -9,8 +9,7 @@ Partial Public Class Form1
 #Region "有关防止SYN洪水攻击选项"
     ''' <summary>
     ''' Runs on Click, after the box has toggled, so Checked is the new state. An exception
-    ''' anywhere, such as opening the key without write access, skips the INI write and the message
-    ''' box with no notice.
+    ''' anywhere, such as opening the key without write access, skips the INI write and is shown.
     ''' </summary>
     Private Sub ApplySynFloodSetting(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox防止SYN洪水攻击.Click
         Dim AA01 As String
@@ -29,6 +28,7 @@ Partial Public Class Form1
                     AA02.SetValue("SynAttackProtect", "1", RegistryValueKind.DWord)
                     EncodingDetection.SystemHelpers.RunCommand("【成功】重新注册表使""防止SYN洪水攻击""功能起作用！" & Application.StartupPath & "\lsass.exe") '记录运行情况到历史记录
                 End If
+                AA02.Close()
 
                 ' The INI write comes after the registry change, so a failed registry step leaves
                 ' the saved state unchanged.
@@ -49,6 +49,7 @@ Partial Public Class Form1
                 MsgBox("关闭 SYN 洪水攻击时，可删除注册表路径下""SYSTEM\CurrentControlSet\Services\Tcpip\Parameters""下名为""SynAttackProtect""的值" & vbCrLf & "执行删除操作完毕," & vbCrLf & "重启系统。" & vbCrLf & "重新该选项会自动还原，不要手动修改注册表以免有风险。")
             End If
         Catch AA04 As Exception
+            MsgBox("设置失败：" & AA04.Message)
         End Try
     End Sub
 #End Region
@@ -76,11 +77,16 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub SavePort3389(ByVal sender As Object, ByVal e As EventArgs) Handles Button_其它安全工具_确定修改3389.Click
         Try
+            ' Only a port from 1 to 65535 is written. Empty text or too many digits fail to convert
+            ' here, before either key is opened, and the catch hides it.
+            If CInt(TextBox_其它安全工具_3389端口.Text.Trim) < 1 Or CInt(TextBox_其它安全工具_3389端口.Text.Trim) > 65535 Then
+                MsgBox("请输入1-65535之间的端口号！")
+                Exit Sub
+            End If
             Dim localmachine1 As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine
             Dim key1 As Microsoft.Win32.RegistryKey
             key1 = localmachine1.OpenSubKey("SYSTEM\CurrentControlSet\Control\Terminal Server\Wds\rdpwd\Tds\tcp", True)
-            ' The text must convert to a 32-bit integer for a DWord. Empty text makes SetValue
-            ' throw, which the catch hides. For example, "  3390 " is trimmed and stored as 3390.
+            ' The text is stored as a DWord. For example, "  3390 " is trimmed and stored as 3390.
             key1.SetValue("PortNumber", TextBox_其它安全工具_3389端口.Text.Trim, RegistryValueKind.DWord)
             key1.Close()
             localmachine1.Close()

@@ -24,10 +24,9 @@ Partial Public Class Form1
                 ' _configDirectory. Both must name the same folder, or the file keeps being
                 ' appended to and never read.
                 If 是否存在对应文件 = True Then
-                    ' If the key is missing, GetINI returns "" and CBool("") throws. The Catch
-                    ' then skips every later setting and StartMonitorThread, so a partly written
-                    ' file leaves the rest of this tab unloaded.
-                    Me.IisRestartEnabled = CBool(GetINI("Data", "enable", "", _configDirectory & "\data\config\iisautorestart.ini"))
+                    ' A missing key, as in the bare "[Data]" an Else branch below writes, reads
+                    ' as False, so the later settings and StartMonitorThread still run.
+                    Me.IisRestartEnabled = CBool(GetINI("Data", "enable", "False", _configDirectory & "\data\config\iisautorestart.ini"))
                     Me.IisRestartHour = GetINI("Data", "hour", "", _configDirectory & "\data\config\iisautorestart.ini")
                     Me.IisRestartMinute = GetINI("Data", "minute", "", _configDirectory & "\data\config\iisautorestart.ini")
                     ComboBox_其它安全工具_定时重启iis时.Text = Me.IisRestartHour
@@ -47,7 +46,7 @@ Partial Public Class Form1
                 '自动重启服务器
                 是否存在对应文件 = My.Computer.FileSystem.FileExists(Application.StartupPath & "\data\config\TimingRestart.ini")
                 If 是否存在对应文件 = True Then
-                    Me.ServerRestartEnabled = CBool(GetINI("Data", "enable", "", _configDirectory & "\data\config\TimingRestart.ini"))
+                    Me.ServerRestartEnabled = CBool(GetINI("Data", "enable", "False", _configDirectory & "\data\config\TimingRestart.ini"))
                     Me.ServerRestartHour = GetINI("Data", "hour", "", _configDirectory & "\data\config\TimingRestart.ini")
                     Me.ServerRestartMinute = GetINI("Data", "minute", "", _configDirectory & "\data\config\TimingRestart.ini")
                     ComboBox其它安全工具_定时重启服务器时.Text = Me.ServerRestartHour
@@ -63,7 +62,7 @@ Partial Public Class Form1
                 '防木马
                 是否存在对应文件 = My.Computer.FileSystem.FileExists(Application.StartupPath & "\data\config\防木马.ini")
                 If 是否存在对应文件 = True Then
-                    CheckBox_防止ASP加密的木马运行.Checked = CBool(GetINI("Data", "阻止加密木马", "", _configDirectory & "\data\config\防木马.ini"))
+                    CheckBox_防止ASP加密的木马运行.Checked = CBool(GetINI("Data", "阻止加密木马", "False", _configDirectory & "\data\config\防木马.ini"))
                 Else
                     My.Computer.FileSystem.WriteAllText(_configDirectory & "\data\config\防木马.ini", "[Data]", True)
                     CheckBox_防止ASP加密的木马运行.Checked = False
@@ -71,7 +70,7 @@ Partial Public Class Form1
                 '防SYN洪水攻击
                 是否存在对应文件 = My.Computer.FileSystem.FileExists(Application.StartupPath & "\data\config\SynResist.ini")
                 If 是否存在对应文件 = True Then
-                    CheckBox防止SYN洪水攻击.Checked = CBool(GetINI("Data", "enable", "", _configDirectory & "\data\config\SynResist.ini"))
+                    CheckBox防止SYN洪水攻击.Checked = CBool(GetINI("Data", "enable", "False", _configDirectory & "\data\config\SynResist.ini"))
                 Else
                     My.Computer.FileSystem.WriteAllText(_configDirectory & "\data\config\SynResist.ini", "[Data]", True)
                     CheckBox防止SYN洪水攻击.Checked = False
@@ -79,8 +78,8 @@ Partial Public Class Form1
                 '危险组件
                 是否存在对应文件 = My.Computer.FileSystem.FileExists(Application.StartupPath & "\data\config\WscriptShell.ini")
                 If 是否存在对应文件 = True Then
-                    CheckBox_关闭WscriptShell.Checked = CBool(GetINI("Data", "enable", "", _configDirectory & "\data\config\WscriptShell.ini"))
-                    CheckBox_关闭shellapplication.Checked = CBool(GetINI("Data", "enableShellApplication", "", _configDirectory & "\data\config\WscriptShell.ini"))
+                    CheckBox_关闭WscriptShell.Checked = CBool(GetINI("Data", "enable", "False", _configDirectory & "\data\config\WscriptShell.ini"))
+                    CheckBox_关闭shellapplication.Checked = CBool(GetINI("Data", "enableShellApplication", "False", _configDirectory & "\data\config\WscriptShell.ini"))
                 Else
                     My.Computer.FileSystem.WriteAllText(_configDirectory & "\data\config\WscriptShell.ini", "[Data]", True)
                     CheckBox_关闭WscriptShell.Checked = False

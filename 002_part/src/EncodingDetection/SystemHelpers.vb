@@ -157,6 +157,9 @@ Module SystemHelpers
         p.StartInfo.RedirectStandardError = True
         p.StartInfo.CreateNoWindow = True
         p.Start()
+        ' The output is read away as it comes, or a full pipe would hold the shell up.
+        p.BeginOutputReadLine()
+        p.BeginErrorReadLine()
         p.StandardInput.AutoFlush = True
         p.StandardInput.WriteLine(cmd)
         ' Without exit the shell keeps waiting for input and WaitForExit never returns.
@@ -318,7 +321,8 @@ Module SystemHelpers
         Dim rep As HttpWebResponse = DirectCast(req.GetResponse(), HttpWebResponse)
         Dim total As Long = rep.ContentLength
 
-        bb.Maximum = CInt(total)
+        ' Without a reported length (-1), Maximum keeps its value and Value stays within it.
+        If total > 0 Then bb.Maximum = CInt(total)
         ' Bytes are shown as KB rounded by CInt, so 1536 bytes shows 2KB.
         bbb.Text = "开始下载：" & CInt(total / 1024) & "KB"
         Dim fileStream As Stream = rep.GetResponseStream()
@@ -337,7 +341,7 @@ Module SystemHelpers
             Application.DoEvents()
 
             target.Write(buffer, 0, readLen)
-            bb.Value = CInt(read)
+            If read <= bb.Maximum Then bb.Value = CInt(read)
             bbb.Text = "已下载：" & CInt(read / 1024) & "/" & CInt(total / 1024) & "KB"
 
             readLen = fileStream.Read(buffer, 0, buffer.Length)
@@ -503,11 +507,12 @@ Module SystemHelpers
             filesystemaccessrule_Deny = New FileSystemAccessRule(IdentityReference, FileSystemRights.FullControl, AccessControlType.Deny)
             Dim Common_Inherit As InheritanceFlags = InheritanceFlags.ObjectInherit Or InheritanceFlags.ContainerInherit
             Dim Common_propagation As PropagationFlags = PropagationFlags.InheritOnly Or PropagationFlags.NoPropagateInherit
-            directorySecurity.AccessRuleFactory(ntAccount, 983551, False, Common_Inherit, Common_propagation, AccessControlType.Allow)
+            Dim filesystemaccessrule_Grant As FileSystemAccessRule = directorySecurity.AccessRuleFactory(ntAccount, 983551, False, Common_Inherit, Common_propagation, AccessControlType.Allow)
             ' Removes every explicit Allow rule and every explicit Deny rule for this identity,
-            ' whatever rights they hold. Inherited rules stay.
+            ' whatever rights they hold, then grants full control. Inherited rules stay.
             directorySecurity.RemoveAccessRuleAll(filesystemaccessrule)
             directorySecurity.RemoveAccessRuleAll(filesystemaccessrule_Deny)
+            directorySecurity.AddAccessRule(filesystemaccessrule_Grant)
             directoryInfo.SetAccessControl(directorySecurity)
         End If
     End Sub
@@ -515,13 +520,15 @@ Module SystemHelpers
     '操作整个文件夹（无，读取，写入，修改，删除）
     Public Sub SetDirectoryPermission(ByVal ACC_path As String, ByVal ACC_user As String, ByVal ACC_level_ As String)
         Dim directoryInfo As New DirectoryInfo(ACC_path)
-        If CType(CType(directoryInfo.Attributes, String) + CType(1, String), Double) <> 0 Then
+        ' A read-only folder is made normal first.
+        If (directoryInfo.Attributes And FileAttributes.ReadOnly) <> 0 Then
             directoryInfo.Attributes = FileAttributes.Normal
         End If
         Dim directorySecurity As DirectorySecurity = directoryInfo.GetAccessControl()
         Select Case ACC_level_
             Case "无"
-                directorySecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule(ACC_user, FileSystemRights.FullControl, InheritanceFlags.ContainerInherit, PropagationFlags.InheritOnly, AccessControlType.Allow))
+                ' No access: full control is denied.
+                directorySecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule(ACC_user, FileSystemRights.FullControl, InheritanceFlags.ContainerInherit, PropagationFlags.InheritOnly, AccessControlType.Deny))
                 directoryInfo.SetAccessControl(directorySecurity)
             Case "读取"
                 ' Rules built without inheritance flags apply only to the folder itself, not its
