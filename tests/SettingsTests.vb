@@ -35,6 +35,14 @@ Public Class SettingsTests
             Assert.False(settings.CheckBox_日志删除.Checked)
             Assert.False(settings.CheckBox删除文件.Checked)
             App.Run(Sub() settings.Close())
+
+            ' A missing key leaves its boxes off and the others still load.
+            IO.File.WriteAllText(ini, "[日志删除]" & vbCrLf & "a=0" & vbCrLf & "[日志改变]" & vbCrLf & "a=1" & vbCrLf)
+            settings = App.Show(Function() New Form2())
+            Assert.False(settings.CheckBox新建文件.Checked)
+            Assert.True(settings.CheckBox编辑文件.Checked)
+            Assert.True(settings.CheckBox_日志改变.Checked)
+            App.Run(Sub() settings.Close())
         Finally
             App.RestoreShipped("log.ini")
             App.Run(Sub()
@@ -70,6 +78,12 @@ Public Class SettingsTests
             Dim mail As Emai = App.Run(Function() Application.OpenForms.OfType(Of Emai)().Single())
             Assert.Equal(0, mail.ComboBox状态.SelectedIndex)
             Assert.True(mail.RadioButton每隔.Checked)
+            ' The number boxes take digits: another key drops what is not a digit and keeps the rest.
+            For Each key As Keys In {Keys.Tab, Keys.A}
+                App.Run(Sub() mail.TextBox每隔.Text = If(key = Keys.A, "45a", "45"))
+                App.Invoke(mail, "TextBox每隔_KeyUp", mail.TextBox每隔, New KeyEventArgs(key))
+                Assert.Equal("45", mail.TextBox每隔.Text)
+            Next
 
             Fill(mail, "", "30", "8", "0")
             Assert.Equal("请填写发送邮箱的信息", App.Shown())

@@ -108,7 +108,7 @@ Public Class Emai
                     TextBox每天分.Focus()
                     Return
                 End If
-                If RadioButton每天.Text.Trim = "" Then
+                If RadioButton每隔.Checked = False And RadioButton每天.Checked = False Then
                     MsgBox("请选择什么时候发送邮件")
                     RadioButton每天.Focus()
                     Return
@@ -157,7 +157,7 @@ Public Class Emai
             MsgBox("设置成功")
             Me.Close()
         Catch ex As Exception
-
+            MsgBox("设置失败：" & ex.Message)
         End Try
     End Sub
 
@@ -184,7 +184,8 @@ Public Class Emai
 
     Private Sub TextBox每隔_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox每隔.KeyUp
         Try
-            Dim strtemp As String = ""
+            ' Another key puts back the text without what is not a digit.
+            Dim strtemp As String = System.Text.RegularExpressions.Regex.Replace(TextBox每隔.Text, "[^0-9]", "")
             If (e.KeyValue > 47 And e.KeyValue < 58) Or (e.KeyValue > 95 And e.KeyValue < 106) Or e.KeyValue = Keys.Back Or e.KeyValue = Keys.Insert Or e.KeyValue = Keys.Delete Then
                 strtemp = TextBox每隔.Text
             Else
@@ -198,7 +199,8 @@ Public Class Emai
 
     Private Sub TextBox每天时_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox每天时.KeyUp
         Try
-            Dim strtemp As String = ""
+            ' Another key puts back the text without what is not a digit.
+            Dim strtemp As String = System.Text.RegularExpressions.Regex.Replace(TextBox每天时.Text, "[^0-9]", "")
             If (e.KeyValue > 47 And e.KeyValue < 58) Or (e.KeyValue > 95 And e.KeyValue < 106) Or e.KeyValue = Keys.Back Or e.KeyValue = Keys.Insert Or e.KeyValue = Keys.Delete Then
                 strtemp = TextBox每天时.Text
             Else
@@ -212,7 +214,8 @@ Public Class Emai
 
     Private Sub TextBox每天分_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox每天分.KeyUp
         Try
-            Dim strtemp As String = ""
+            ' Another key puts back the text without what is not a digit.
+            Dim strtemp As String = System.Text.RegularExpressions.Regex.Replace(TextBox每天分.Text, "[^0-9]", "")
             If (e.KeyValue > 47 And e.KeyValue < 58) Or (e.KeyValue > 95 And e.KeyValue < 106) Or e.KeyValue = Keys.Back Or e.KeyValue = Keys.Insert Or e.KeyValue = Keys.Delete Then
                 strtemp = TextBox每天分.Text
             Else

@@ -145,7 +145,7 @@ Partial Public Class Form1
                     Dim resources As ResourceManager
                     resources = EmbeddedResources.ResourceManager
                     Dim abytes As Byte() = resources.GetObject("软件一键更新器") '读取一个资源文件软件的一键更新器
-                    Dim fs As New FileStream(Application.StartupPath & "\软件升级更新器.exe", FileMode.OpenOrCreate)
+                    Dim fs As New FileStream(Application.StartupPath & "\软件升级更新器.exe", FileMode.Create)
                     Dim binaryWriter1 As New BinaryWriter(fs)
                     binaryWriter1.Write(abytes)
                     fs.Close()

@@ -50,7 +50,7 @@ Public Class Form2
             WriteINI("过虑", "a", TextBox过虑.Text, iniPath)
             ' Checked becomes the string "True" or "False", while the click handlers below
             ' write "1" or "0"; loading accepts either. These are the same keys the 监控内容
-            ' checkboxes write on click, so saving overwrites them with this group's state.
+            ' checkboxes write on click, and a click there sets the box of this group as well.
             WriteINI("日志添加", "a", CheckBox_日志添加.Checked, Application.StartupPath & "\log.ini")
             WriteINI("日志删除", "a", CheckBox_日志删除.Checked, Application.StartupPath & "\log.ini")
             WriteINI("日志更名", "a", CheckBox_日志更名.Checked, Application.StartupPath & "\log.ini")
@@ -81,22 +81,21 @@ Public Class Form2
             TextBox1.Text = GetINI("允许存在的路径", "a", "", iniPath)
             TextBox过虑.Text = GetINI("过虑", "a", "", iniPath)
 
-            ' Both checkbox groups read the same keys. An empty value cannot convert to
-            ' Boolean, so a missing key throws and the remaining controls keep their designer
-            ' defaults.
-            CheckBox新建文件.Checked = GetINI("日志添加", "a", "", iniPath)
-            CheckBox编辑文件.Checked = GetINI("日志改变", "a", "", iniPath)
-            CheckBox文件重命名.Checked = GetINI("日志更名", "a", "", iniPath)
-            CheckBox删除文件.Checked = GetINI("日志删除", "a", "", iniPath)
+            ' Both checkbox groups read the same keys. A missing key reads as False, so its
+            ' boxes are off and the remaining controls still load.
+            CheckBox新建文件.Checked = GetINI("日志添加", "a", "False", iniPath)
+            CheckBox编辑文件.Checked = GetINI("日志改变", "a", "False", iniPath)
+            CheckBox文件重命名.Checked = GetINI("日志更名", "a", "False", iniPath)
+            CheckBox删除文件.Checked = GetINI("日志删除", "a", "False", iniPath)
 
 
 
 
-            CheckBox_日志添加.Checked = GetINI("日志添加", "a", "", Application.StartupPath & "\log.ini")
-            CheckBox_日志删除.Checked = GetINI("日志删除", "a", "", Application.StartupPath & "\log.ini")
-            CheckBox_日志更名.Checked = GetINI("日志更名", "a", "", Application.StartupPath & "\log.ini")
-            CheckBox_日志改变.Checked = GetINI("日志改变", "a", "", Application.StartupPath & "\log.ini")
-            CheckBox_日志特征码.Checked = GetINI("日志特征码", "a", "", Application.StartupPath & "\log.ini")
+            CheckBox_日志添加.Checked = GetINI("日志添加", "a", "False", Application.StartupPath & "\log.ini")
+            CheckBox_日志删除.Checked = GetINI("日志删除", "a", "False", Application.StartupPath & "\log.ini")
+            CheckBox_日志更名.Checked = GetINI("日志更名", "a", "False", Application.StartupPath & "\log.ini")
+            CheckBox_日志改变.Checked = GetINI("日志改变", "a", "False", Application.StartupPath & "\log.ini")
+            CheckBox_日志特征码.Checked = GetINI("日志特征码", "a", "False", Application.StartupPath & "\log.ini")
 
         Catch ex As Exception
 
@@ -119,6 +118,7 @@ Public Class Form2
                 WriteINI("日志添加", "a", "0", iniPath)
                 Form1.新建 = False
             End If
+            CheckBox_日志添加.Checked = CheckBox新建文件.Checked
 
         Catch ex As Exception
 
@@ -136,6 +136,7 @@ Public Class Form2
                 WriteINI("日志改变", "a", "0", iniPath)
                 Form1.编辑 = False
             End If
+            CheckBox_日志改变.Checked = CheckBox编辑文件.Checked
 
         Catch ex As Exception
 
@@ -154,6 +155,7 @@ Public Class Form2
                 WriteINI("日志更名", "a", "0", iniPath)
                 Form1.重命名 = False
             End If
+            CheckBox_日志更名.Checked = CheckBox文件重命名.Checked
 
         Catch ex As Exception
 
@@ -171,6 +173,7 @@ Public Class Form2
                 WriteINI("日志删除", "a", "0", iniPath)
                 Form1.删除 = False
             End If
+            CheckBox_日志删除.Checked = CheckBox删除文件.Checked
 
         Catch ex As Exception
 

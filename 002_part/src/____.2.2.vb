@@ -31,15 +31,16 @@ Public Class 查看内容
                 Me.TextBox内容.Text = My.Computer.FileSystem.ReadAllText(路径地址, fileEncode)
             End If
         Catch ex As Exception
-
+            MsgBox("无法读取文件：" & ex.Message)
         End Try
 
     End Sub
 
     Private Sub Button打开文件目录_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button打开文件目录.Click
         Try
-            ' Keeps the path up to its last backslash, e.g. C:\web\a.asp gives C:\web\.
-            System.Diagnostics.Process.Start("Explorer.exe", Mid(路径地址, 1, InStrRev(路径地址, "\")))
+            ' Keeps the path up to its last backslash, e.g. C:\web\a.asp gives C:\web\, quoted for
+            ' Explorer.exe.
+            System.Diagnostics.Process.Start("Explorer.exe", """" & Mid(路径地址, 1, InStrRev(路径地址, "\")) & """")
         Catch ex As Exception
 
         End Try

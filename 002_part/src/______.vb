@@ -55,14 +55,16 @@ Public Class 自定义病毒库
 
                 Form1.自定义病毒库str = TextBox病毒库.Text.Trim
 
-                ' Line breaks are removed so the whole list travels in one query value.
-                Dim mn As String = "http://" & httpurl22 & "/upload.asp?f=" & TextBox病毒库.Text.Trim().Replace(Chr(13), "").Replace(Chr(10), "") & "&id=" & 网卡号22
+                ' Line breaks are removed and the rest escaped, so the whole list travels in one
+                ' query value.
+                Dim mn As String = "http://" & httpurl22 & "/upload.asp?f=" & Uri.EscapeDataString(TextBox病毒库.Text.Trim().Replace(Chr(13), "").Replace(Chr(10), "")) & "&id=" & 网卡号22
                 WebBrowser1.Navigate(mn)
                 MsgBox("你的自定义病毒库已经更新!")
 
                 Me.Close()
             End If
         Catch ex As Exception
+            MsgBox("保存失败：" & ex.Message)
         End Try
     End Sub
 End Class
