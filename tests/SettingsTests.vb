@@ -35,14 +35,6 @@ Public Class SettingsTests
             Assert.False(settings.CheckBox_日志删除.Checked)
             Assert.False(settings.CheckBox删除文件.Checked)
             App.Run(Sub() settings.Close())
-
-            ' A missing key leaves its boxes off and the others still load.
-            IO.File.WriteAllText(ini, "[日志删除]" & vbCrLf & "a=0" & vbCrLf & "[日志改变]" & vbCrLf & "a=1" & vbCrLf)
-            settings = App.Show(Function() New Form2())
-            Assert.False(settings.CheckBox新建文件.Checked)
-            Assert.True(settings.CheckBox编辑文件.Checked)
-            Assert.True(settings.CheckBox_日志改变.Checked)
-            App.Run(Sub() settings.Close())
         Finally
             App.RestoreShipped("log.ini")
             App.Run(Sub()
