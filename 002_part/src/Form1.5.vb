@@ -181,6 +181,9 @@ Partial Public Class Form1
         Try
             Dim mwatch = New IO.FileSystemWatcher
             mwatch.Path = path
+            ' The handlers fill the window's list, show balloons and start its timers, so the
+            ' events are raised on the window's thread.
+            mwatch.SynchronizingObject = Me
             _pendingFiles.Add(mwatch)
             _fileCount = _fileCount + 1
             ToolStripStatusLabel监控状态.Text = DecodeString(10202) & _fileCount & DecodeString(10232)
@@ -250,9 +253,8 @@ Partial Public Class Form1
                             NotifyIcon1.ShowBalloonTip(2000)
                             jkj = DecodeString(10308)
                             添加(DecodeString(10316), path, jkj)
-                            ' Timer1 clears sw and disables itself on its next tick. This handler runs
-                            ' on a watcher thread, so the forms timers are started on the window's.
-                            Me.BeginInvoke(Sub() Timer1.Enabled = True)
+                            ' Timer1 clears sw and disables itself on its next tick.
+                            Timer1.Enabled = True
                             sw = 1
                             If CheckBox改名保护.Checked Then
                                 File.Move(path, path & DecodeString(10324) & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & DecodeString(10336))
@@ -263,7 +265,7 @@ Partial Public Class Form1
                             If CheckBox木马特征.Checked And Not 收件人.ToString = "" And Timer木马特征.Enabled = False Then
                                 Dim sendThread As New Thread(AddressOf 发送邮件)
                                 sendThread.Start()
-                                Me.BeginInvoke(Sub() Timer木马特征.Enabled = True)
+                                Timer木马特征.Enabled = True
                             End If
                             ' An infected file is reported once and skips the ordinary rename
                             ' entry.
@@ -294,7 +296,7 @@ Partial Public Class Form1
                     If Not dfj(aa).ToString = "" Then
                         If ByVale.FullPath.ToLower.Contains(dfj(aa).ToString.ToLower) Then
                             添加(DecodeString(10372), ByVale.OldFullPath & DecodeString(10380) & ByVale.FullPath.ToString, jkj)
-                            Me.BeginInvoke(Sub() Timer1.Enabled = True)
+                            Timer1.Enabled = True
                             sw = 1
                             Return
                         End If
@@ -302,7 +304,7 @@ Partial Public Class Form1
                 Next
             Else
                 添加(DecodeString(10390), ByVale.OldFullPath & DecodeString(10398) & ByVale.FullPath.ToString, jkj)
-                Me.BeginInvoke(Sub() Timer1.Enabled = True)
+                Timer1.Enabled = True
                 sw = 1
                 Return
             End If

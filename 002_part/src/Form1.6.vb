@@ -68,9 +68,7 @@ Partial Public Class Form1
                             NotifyIcon1.ShowBalloonTip(1000)
                             btfc = "检测到ASP木马#drop"
                             添加("(asp木马)", tjdz, btfc)
-                            ' The watcher calls this on its own thread; the forms timers are started
-                            ' on the window's thread, where they tick.
-                            Me.BeginInvoke(Sub() Timer1.Enabled = True)
+                            Timer1.Enabled = True
                             sw = 1
                             If CheckBox改名保护.Checked = True Then
                                 ' The suffix joins the year, hour, minute, second and millisecond
@@ -88,7 +86,7 @@ Partial Public Class Form1
                                 ' the mail server.
                                 Dim process As New Threading.Thread(AddressOf 发送邮件)
                                 process.Start()
-                                Me.BeginInvoke(Sub() Timer木马特征.Enabled = True)
+                                Timer木马特征.Enabled = True
                             End If
                             ' A detected file is logged once here and never reaches the path
                             ' filters below.
@@ -123,7 +121,7 @@ Partial Public Class Form1
                             If ByVale.FullPath.ToLower.Contains("regedit.exe") = True Or ByVale.FullPath.ToLower.Contains("d0.exe") = True Then
                             Else
                                 添加("(剑儿木马)", ByVale.FullPath.ToString, btfc)
-                                Me.BeginInvoke(Sub() Timer1.Enabled = True)
+                                Timer1.Enabled = True
                                 sw = 1
                                 Exit Sub
                             End If
@@ -132,7 +130,7 @@ Partial Public Class Form1
                 Next
             Else
                 添加("(新建文件)", ByVale.FullPath.ToString, btfc)
-                Me.BeginInvoke(Sub() Timer1.Enabled = True)
+                Timer1.Enabled = True
                 sw = 1
             End If
         Catch ex As Exception
@@ -197,7 +195,7 @@ Partial Public Class Form1
                                 NotifyIcon1.ShowBalloonTip(2000)
                                 btfc = "检测到ASP木马#drop"
                                 添加("(asp木马)", tjbh, btfc)
-                                Me.BeginInvoke(Sub() Timer1.Enabled = True)
+                                Timer1.Enabled = True
                                 sw = 1
                                 If CheckBox改名保护.Checked = True Then
                                     System.IO.File.Move(tjbh, tjbh & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护")
@@ -207,7 +205,7 @@ Partial Public Class Form1
                                 If CheckBox木马特征.Checked = True And 收件人.ToString <> "" And Timer木马特征.Enabled = False Then
                                     Dim process As New Threading.Thread(AddressOf 发送邮件)
                                     process.Start()
-                                    Me.BeginInvoke(Sub() Timer木马特征.Enabled = True)
+                                    Timer木马特征.Enabled = True
                                 End If
                                 Exit Sub
                             End If
@@ -233,7 +231,7 @@ Partial Public Class Form1
                         If lb(i).ToString <> "" Then
                             If ByVale.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
                                 添加("(剑儿木马)", tjbh, btfc)
-                                Me.BeginInvoke(Sub() Timer1.Enabled = True)
+                                Timer1.Enabled = True
                                 sw = 1
                                 Exit Sub
                             End If
@@ -242,7 +240,7 @@ Partial Public Class Form1
                     Next
                 Else
                     添加("(修改文件)", tjbh, btfc)
-                    Me.BeginInvoke(Sub() Timer1.Enabled = True)
+                    Timer1.Enabled = True
                     sw = 1
                 End If
             End If
@@ -272,7 +270,7 @@ Partial Public Class Form1
                     If lb(i).ToString <> "" Then
                         If ByVale.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
                             添加("(删除文件)", ByVale.FullPath.ToString, "")
-                            Me.BeginInvoke(Sub() Timer1.Enabled = True)
+                            Timer1.Enabled = True
                             sw = 1
                             Exit Sub
                         End If
@@ -280,7 +278,7 @@ Partial Public Class Form1
                 Next
             Else
                 添加("(删除文件)", ByVale.FullPath.ToString, "")
-                Me.BeginInvoke(Sub() Timer1.Enabled = True)
+                Timer1.Enabled = True
                 sw = 1
             End If
         Catch ex As Exception
