@@ -28,20 +28,27 @@ Public NotInheritable Class App
         ' The UI thread touches no shared member until this constructor has run.
         Dim ready As New Threading.ManualResetEvent(False)
         Dim control As Control = Nothing
+        Dim failure As Exception = Nothing
         Dim ui As New Threading.Thread(
             Sub()
-                control = New Control()
-                Dim handle As IntPtr = control.Handle
-                Dim timer As New Timer() With {.Interval = 100}
-                AddHandler timer.Tick, Sub(sender, e) AnswerDialogs()
-                timer.Start()
-                ready.Set()
+                Try
+                    control = New Control()
+                    Dim handle As IntPtr = control.Handle
+                    Dim timer As New Timer() With {.Interval = 100}
+                    AddHandler timer.Tick, Sub(sender, e) AnswerDialogs()
+                    timer.Start()
+                Catch ex As Exception
+                    failure = ex
+                Finally
+                    ready.Set()
+                End Try
                 Application.Run()
             End Sub)
         ui.SetApartmentState(Threading.ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
         ready.WaitOne()
+        If failure IsNot Nothing Then Throw New InvalidOperationException("The UI thread did not start.", failure)
         Host = control
     End Sub
 
