@@ -48,4 +48,27 @@ Public Class StartTests
             IO.File.Delete(IO.Path.Combine(App.Folder, "MySkin.ini"))
         End Try
     End Sub
+
+    <Fact>
+    Public Sub AVersionCheckDownloadThatIsCutOffLeavesNoFileToStart()
+        ' The server stops halfway through the first chunk of the updater.
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim server As New Threading.Thread(Sub()
+                                               Using client As Net.Sockets.TcpClient = listener.AcceptTcpClient()
+                                                   client.GetStream().Read(New Byte(4095) {}, 0, 4096)
+                                                   Dim reply As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Transfer-Encoding: chunked" & vbCrLf & vbCrLf & "186a0" & vbCrLf & New String("x"c, 4096))
+                                                   client.GetStream().Write(reply, 0, reply.Length)
+                                               End Using
+                                           End Sub)
+        server.Start()
+        Dim main As Form1 = App.Main
+        Dim updater As String = IO.Path.Combine(App.NewFolder(), "一键更新.exe")
+        Try
+            App.Run(Sub() Form1.DownloadFile("http://localhost:" & DirectCast(listener.LocalEndpoint, Net.IPEndPoint).Port & "/", updater, main.ProgressBar1))
+            Assert.False(IO.File.Exists(updater))
+        Finally
+            listener.Stop()
+        End Try
+    End Sub
 End Class

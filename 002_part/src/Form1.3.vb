@@ -43,6 +43,7 @@ Partial Public Class Form1
 
     Public Shared Sub DownloadFile(ByVal URL As String, ByVal Filename As String, ByVal Prog As ProgressBar)
         Dim ex As Exception
+        Dim fsOut As FileStream = Nothing
         Try
             Dim hwRq As HttpWebRequest
             Dim hwRes As HttpWebResponse
@@ -56,7 +57,7 @@ Partial Public Class Form1
                 Prog.Maximum = CInt(ContentLength)
             End If
             Dim smRes As Stream = hwRes.GetResponseStream()
-            Dim fsOut As New FileStream(Filename, FileMode.Create)
+            fsOut = New FileStream(Filename, FileMode.Create)
             ' The upper bound is 1024, so the buffer holds 1025 bytes.
             Dim bufffer(1024) As Byte
             Dim bytesread As Integer
@@ -76,6 +77,12 @@ Partial Public Class Form1
             fsOut.Close()
             smRes.Close()
         Catch ex
+            ' A download that fails once the file is made leaves no partial file, so the callers'
+            ' File.Exists check sees the failure.
+            If fsOut IsNot Nothing Then
+                fsOut.Close()
+                File.Delete(Filename)
+            End If
         End Try
     End Sub
 
