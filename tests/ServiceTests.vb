@@ -27,12 +27,12 @@ Public Class ServiceTests
             For Each setting As String In {Nothing, "false", "yes"}
                 IO.File.Delete(ini)
                 If setting IsNot Nothing Then IO.File.WriteAllText(ini, "[Automatic]" & vbCrLf & "auto=" & setting & vbCrLf)
-                service.ss()
+                service.CheckAutomaticStart()
                 Threading.Thread.Sleep(1000)
                 Assert.Empty(Monitors())
             Next
             IO.File.WriteAllText(ini, "[automatic]" & vbCrLf & "AUTO=True" & vbCrLf)
-            service.ss()
+            service.CheckAutomaticStart()
             Assert.True(App.WaitFor(Function() Monitors().Length = 1, 10))
             Threading.Thread.Sleep(1000)
             Assert.Single(Monitors())

@@ -4,8 +4,8 @@ Imports Microsoft.VisualBasic.FileIO
 Public Class Service1
     Inherits System.ServiceProcess.ServiceBase
 
-    Private path As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "server.ini")
-    Private path2 As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
+    Private iniPath As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "server.ini")
+    Private programFolder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
     Private Declare Ansi Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, _
                         ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Private Declare Ansi Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, _
@@ -73,14 +73,14 @@ Public Class Service1
     End Sub
     Friend WithEvents Timer2 As System.Timers.Timer
     Public Function GetINI(ByVal Section As String, ByVal AppName As String, ByVal lpDefault As String, ByVal FileName As String) As String
-        Dim pocess As String = ""
+        Dim buffer As String = ""
         ' Pads the buffer to 256 spaces so the API has room to write into; its length is passed as
         ' nSize.
-        pocess = LSet(pocess, 256)
-        GetPrivateProfileString(Section, AppName, lpDefault, pocess, Len(pocess), FileName)
+        buffer = LSet(buffer, 256)
+        GetPrivateProfileString(Section, AppName, lpDefault, buffer, Len(buffer), FileName)
         ' The API null-terminates what it copies into the 256-character buffer, so the value is
         ' the text before the first Chr(0); a stored "true" comes back as "true".
-        Return Left(pocess, InStr(pocess, Chr(0)) - 1)
+        Return Left(buffer, InStr(buffer, Chr(0)) - 1)
         '返回读取的指定的字符串
     End Function
     Public Function WriteINI(ByVal Section As String, ByVal AppName As String, ByVal lpDefault As String, ByVal FileName As String) As Long
@@ -92,7 +92,7 @@ Public Class Service1
         ' Add code here to start your service. 
         Try
             ' Checks once right away so startup does not wait for the first tick.
-            ss()
+            CheckAutomaticStart()
             ' 5000 ms, so a monitor that exits is restarted within about 5 seconds.
             Timer2.Interval = 5000
             Timer2.Enabled = True
@@ -100,7 +100,7 @@ Public Class Service1
         Catch ex As Exception
             ' Errors are appended one per line to servererr.txt beside the executable instead of
             ' stopping the service.
-            IO.File.AppendAllText(path2 + "servererr.txt", ex.Message + vbCrLf)
+            IO.File.AppendAllText(programFolder + "servererr.txt", ex.Message + vbCrLf)
         End Try
     End Sub
 
@@ -113,52 +113,43 @@ Public Class Service1
         End Try
     End Sub
 
-    Sub ss()
+    Sub CheckAutomaticStart()
         Try
-            Dim command As String = ""
-            If GetINI("Automatic", "auto", "", path).ToString <> "" Then command = GetINI("Automatic", "auto", "", path)
+            Dim command As String = GetINI("Automatic", "auto", "", iniPath)
 
             If command <> "" Then
                 command = command.ToLower()
                 ' Only "true" in any letter case launches the monitor; a missing key, missing file
                 ' or any other value does nothing.
                 If command = "true" Then
-                    str()
+                    StartMonitor()
                 Else
                     Return
                 End If
             End If
         Catch ex As Exception
-            IO.File.AppendAllText(path2 + "servererr.txt", ex.Message + vbCrLf)
+            IO.File.AppendAllText(programFolder + "servererr.txt", ex.Message + vbCrLf)
         End Try
     End Sub
 
 
-    Sub str()
+    Sub StartMonitor()
         Try
-            Dim falg As Boolean = False
-
             ' Matched by process name without the ".exe" extension; any running copy counts,
             ' whoever started it.
             Dim procs As System.Diagnostics.Process() = Process.GetProcessesByName("剑儿服务器木马监控器")
 
             If procs.Length = 0 Then
-                falg = False
-            Else
-                falg = True
-            End If
-
-            If falg = False Then
 
                 ' The monitor is looked for only in the service's own folder; if it is absent
                 ' nothing starts and nothing is logged.
-                If My.Computer.FileSystem.FileExists(path2 + "剑儿服务器木马监控器.exe") = True Then
-                    Dim SN As String = path2 + "剑儿服务器木马监控器.exe"
+                If My.Computer.FileSystem.FileExists(programFolder + "剑儿服务器木马监控器.exe") = True Then
+                    Dim monitorPath As String = programFolder + "剑儿服务器木马监控器.exe"
 
                     Dim P As New Process
-                    Dim sr As New ProcessStartInfo(SN)
+                    Dim startInfo As New ProcessStartInfo(monitorPath)
 
-                    P.StartInfo = sr
+                    P.StartInfo = startInfo
                     P.Start()
                     ' The monitor runs on; only this process handle is let go.
                     P.Dispose()
@@ -166,16 +157,16 @@ Public Class Service1
             End If
 
         Catch ex As Exception
-            IO.File.AppendAllText(path2 + "servererr.txt", ex.Message + vbCrLf)
+            IO.File.AppendAllText(programFolder + "servererr.txt", ex.Message + vbCrLf)
         End Try
     End Sub
 
     Private Sub Timer2_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer2.Elapsed
         Try
-            ss()
+            CheckAutomaticStart()
 
         Catch ex As Exception
-            IO.File.AppendAllText(path2 + "servererr.txt", ex.Message + vbCrLf)
+            IO.File.AppendAllText(programFolder + "servererr.txt", ex.Message + vbCrLf)
         End Try
     End Sub
 End Class
