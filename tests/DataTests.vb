@@ -44,7 +44,7 @@ Public Class DataTests
         Dim port As Integer
         Dim received As Task(Of String) = Receive(port)
         App.Run(Sub()
-                    main.TrustedListView.Items.Clear()
+                    main.EventListView.Items.Clear()
                     main.添加("(新建文件)", "/srv/www/upload/a.asp", "")
                     main.SmtpUrl = "127.0.0.1:" & port
                     main.mailuser = "monitor.bot@example.com"
@@ -70,7 +70,7 @@ Public Class DataTests
         Dim html As String = Text.Encoding.GetEncoding("GB2312").GetString(bytes.ToArray())
         Assert.Contains("<td>(新建文件)</td><td>/srv/www/upload/a.asp</td>", html)
         Assert.StartsWith("邮件统计:", main.MailCountLabel.Text)
-        App.Run(Sub() main.TrustedListView.Items.Clear())
+        App.Run(Sub() main.EventListView.Items.Clear())
     End Sub
 
     <Fact>
@@ -78,15 +78,15 @@ Public Class DataTests
         Dim main As Form1 = App.Main
         accessdb.执行数据库("delete from 信任文件")
         App.Run(Sub()
-                    main.TrustedListView.Items.Clear()
+                    main.EventListView.Items.Clear()
                     main.添加("(新建文件)", "/srv/www/a.asp", "")
                     main.添加("(新建文件)", "/srv/www/b.asp", "")
                     main.添加("(新建文件)", "/srv/www/c.asp", "")
                 End Sub)
         For row As Integer = 0 To 2
             App.Run(Sub()
-                        main.TrustedListView.SelectedItems.Clear()
-                        main.TrustedListView.Items(row).Selected = True
+                        main.EventListView.SelectedItems.Clear()
+                        main.EventListView.Items(row).Selected = True
                     End Sub)
             App.Click(main.添加信任ToolStripMenuItem)
         Next
@@ -105,7 +105,7 @@ Public Class DataTests
         accessdb.执行数据库("delete from 信任文件")
         App.Run(Sub()
                     main.ListBox_信任文件.Items.Clear()
-                    main.TrustedListView.Items.Clear()
+                    main.EventListView.Items.Clear()
                 End Sub)
     End Sub
 
@@ -129,10 +129,10 @@ Public Class DataTests
         App.Run(Sub() main.TabControl1.SelectedIndex = 0)
         App.Run(Sub() main.TabControl1.SelectedIndex = 1)
         Assert.Contains("2026-1-1.txt", App.Run(Function() main.ListBox日志列表.Items.Cast(Of String)().ToArray()))
-        Assert.Equal({"/srv/recent.asp", "/srv/old-new.asp", "/srv/old-gone.asp"}, App.Run(Function() main.QuarantineListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text).ToArray()))
+        Assert.Equal({"/srv/recent.asp", "/srv/old-new.asp", "/srv/old-gone.asp"}, App.Run(Function() main.LogListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text).ToArray()))
         ' The query's SQL is hidden and fails here; the rows listed stay.
         App.Click(main.Button_日志查看_确定)
-        Assert.Equal(3, App.Run(Function() main.QuarantineListView.Items.Count))
+        Assert.Equal(3, App.Run(Function() main.LogListView.Items.Count))
 
         Dim dialog As 删除日志 = App.Show(Function() New 删除日志())
         App.Shown()
@@ -158,18 +158,18 @@ Public Class DataTests
         Dim seen As String = Nothing
         App.Inspect = Sub(form) If TypeOf form Is 查看内容 Then seen = DirectCast(form, 查看内容).TextBox路径.Text
         App.Run(Sub()
-                    main.QuarantineListView.Items(0).SubItems(2).Text = file
-                    main.QuarantineListView.Items(0).Selected = True
+                    main.LogListView.Items(0).SubItems(2).Text = file
+                    main.LogListView.Items(0).Selected = True
                 End Sub)
         App.Click(main.ToolStripMenuItem8)
         App.Inspect = Nothing
         Assert.Equal(file, seen)
         App.Click(main.添加信任ToolStripMenuItem1)
-        Assert.Equal(1, App.Run(Function() main.QuarantineListView.Items.Count))
+        Assert.Equal(1, App.Run(Function() main.LogListView.Items.Count))
         Assert.Equal(1, accessdb.读取数据库("select * from 信任文件 where 文件名='" & file & "'").Rows.Count)
-        App.Run(Sub() main.QuarantineListView.Items(0).Selected = True)
+        App.Run(Sub() main.LogListView.Items(0).Selected = True)
         App.Click(main.ToolStripMenuItem6)
-        Assert.Equal(0, App.Run(Function() main.QuarantineListView.Items.Count))
+        Assert.Equal(0, App.Run(Function() main.LogListView.Items.Count))
         IO.File.Delete(logFile)
         accessdb.执行数据库("delete from 信任文件")
         App.Run(Sub() main.ListBox_信任文件.Items.Clear())

@@ -13,7 +13,7 @@ Public Class FolderTests
     <Fact>
     Public Sub WatchedFoldersAreAddedOnceRemovedClearedAndSaved()
         Dim main As Form1 = App.Main
-        Dim ini As String = CStr(App.Field(main, "IniValue"))
+        Dim ini As String = CStr(App.Field(main, "ServerIniPath"))
         Dim a As String = App.NewFolder(), b As String = App.NewFolder()
         App.Click(main.Button清空目录)
         AddFolder(main, a)

@@ -3,7 +3,7 @@ Imports 剑儿服务器木马监控器
 
 Public Class MonitoringTests
     Private Shared Function Rows(ByVal main As Form1) As String()
-        Return App.Run(Function() main.TrustedListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & " " & i.SubItems(1).Text).ToArray())
+        Return App.Run(Function() main.EventListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & " " & i.SubItems(1).Text).ToArray())
     End Function
 
     Private Shared Function Listed(ByVal main As Form1, ByVal row As String) As Boolean
@@ -34,7 +34,7 @@ Public Class MonitoringTests
         Assert.True(Listed(main, "(修改文件) " & file))
         IO.File.Delete(file)
         Assert.True(Listed(main, "(删除文件) " & file))
-        Assert.Contains(Environment.UserName, App.Run(Function() main.TrustedListView.Items(0).SubItems(2).Text))
+        Assert.Contains(Environment.UserName, App.Run(Function() main.EventListView.Items(0).SubItems(2).Text))
         ' Mono's watcher reports a rename as a delete and a create; the handler gets what Windows sends.
         App.Run(Sub() main.更名文件(Nothing, New RenamedEventArgs(WatcherChangeTypes.Renamed, folder, "new.txt", "page.txt")))
         Assert.True(Listed(main, "{10390} " & file & "{10398}" & Path.Combine(folder, "new.txt")))
@@ -67,7 +67,7 @@ Public Class MonitoringTests
         Dim file As String = Path.Combine(folder, "shell.aspx")
         IO.File.WriteAllText(file, "<%eval(request(""a""))%>")
         Assert.True(Listed(main, "(asp木马) 【木马特征】" & file))
-        Assert.Equal(Color.Red, App.Run(Function() main.TrustedListView.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "(asp木马)").BackColor))
+        Assert.Equal(Color.Red, App.Run(Function() main.EventListView.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "(asp木马)").BackColor))
         Assert.True(App.WaitFor(Function() Not IO.File.Exists(file)))
         Assert.NotEmpty(Directory.GetFiles(folder, "shell.aspx.*..改名保护"))
         Assert.True(App.WaitFor(Function() main.Timer木马特征.Enabled))
@@ -91,7 +91,7 @@ Public Class MonitoringTests
         IO.File.WriteAllText(Path.Combine(folder, "c.html"), "eval(request")
         IO.File.WriteAllText(Path.Combine(folder, "d.asa"), "eval(request")
         App.Run(Sub()
-                    main.TrustedListView.Items.Clear()
+                    main.EventListView.Items.Clear()
                     main.木马监控后缀 = "|.asp|.asa"
                     main.特征码 = "eval(request"
                     main.过虑列表 = "web|Regedit.exe"
@@ -121,7 +121,7 @@ Public Class MonitoringTests
                       "(删除文件) " & Path.Combine(folder, "web.old")}, Rows(main))
 
         App.Run(Sub()
-                    main.TrustedListView.Items.Clear()
+                    main.EventListView.Items.Clear()
                     main.过虑列表 = ""
                     main.过虑列表no = ""
                     main.ListBox_信任文件.Items.Add(Path.Combine(folder, "b.ASPX"))
@@ -136,18 +136,18 @@ Public Class MonitoringTests
     Public Sub AddListsTheEventWithUserAndTimeAndMarksSignatureHits()
         Dim main As Form1 = App.Main
         App.Run(Sub()
-                    main.TrustedListView.Items.Clear()
+                    main.EventListView.Items.Clear()
                     main.添加("Created", "/srv/a.asp", "")
                     main.添加("Renamed", "/srv/b.asp", "hit")
                 End Sub)
-        Dim items As ListViewItem() = App.Run(Function() main.TrustedListView.Items.Cast(Of ListViewItem)().ToArray())
+        Dim items As ListViewItem() = App.Run(Function() main.EventListView.Items.Cast(Of ListViewItem)().ToArray())
         Assert.Equal({"Created", "/srv/a.asp", Environment.UserName}, items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(3).Select(Function(s) s.Text))
         Assert.True(Date.Parse(items(0).SubItems(3).Text) > Now.AddMinutes(-1))
         Assert.NotEqual(Color.Red, items(0).BackColor)
         Assert.Equal("【木马特征】/srv/b.asp", items(1).SubItems(1).Text)
         Assert.Equal(Color.Red, items(1).BackColor)
         Assert.Equal("/srv/b.asp", App.Field(main, "_currentPath"))
-        App.Run(Sub() main.TrustedListView.Items.Clear())
+        App.Run(Sub() main.EventListView.Items.Clear())
     End Sub
 
     <Fact>
@@ -163,17 +163,17 @@ Public Class MonitoringTests
         Dim file As String = Path.Combine(App.NewFolder(), "view.asp")
         IO.File.WriteAllText(file, "内容 text")
         App.Run(Sub()
-                    main.TrustedListView.Items.Clear()
+                    main.EventListView.Items.Clear()
                     main.添加("(新建文件)", file, "")
                     main.添加("(删除文件)", file & ".old", "")
-                    main.TrustedListView.Items(1).Selected = True
+                    main.EventListView.Items(1).Selected = True
                 End Sub)
         App.Click(main.删除选中ToolStripMenuItem)
         Assert.Equal({"(新建文件) " & file}, Rows(main))
 
         Dim seen As String = Nothing
         App.Inspect = Sub(dialog) If TypeOf dialog Is 查看内容 Then seen = DirectCast(dialog, 查看内容).TextBox内容.Text
-        App.Run(Sub() main.TrustedListView.Items(0).Selected = True)
+        App.Run(Sub() main.EventListView.Items(0).Selected = True)
         App.Click(main.查看内容ToolStripMenuItem)
         App.Inspect = Nothing
         Assert.Equal("内容 text", seen)

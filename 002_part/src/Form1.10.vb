@@ -207,7 +207,7 @@ Partial Public Class Form1
             Dim AA05 As DataTable
             ' With no selected row, SelectedItems(0) throws and the catch ends the handler
             ' silently.
-            AA02 = TrustedListView.SelectedItems(0).SubItems(1).Text
+            AA02 = EventListView.SelectedItems(0).SubItems(1).Text
 
             ' A "→" at position 0 is ignored. Otherwise the text after the first arrow is used,
             ' e.g. "a.asp→D:\web\a.asp" gives "D:\web\a.asp".
@@ -250,7 +250,7 @@ Partial Public Class Form1
     ''' Unlike TrustFileFromList, this does not stop when the file is already trusted. The rename
     ''' and the removal from the list still happen.
     ''' </summary>
-    Private Sub RestoreQuarantinedFile(ByVal sender As Object, ByVal e As EventArgs) Handles 添加信任ToolStripMenuItem1.Click
+    Private Sub TrustFileFromLogList(ByVal sender As Object, ByVal e As EventArgs) Handles 添加信任ToolStripMenuItem1.Click
         Dim AA01, AA08, AA02, AA07 As String
         Dim AA03() As String
         Dim AA04() As String
@@ -258,8 +258,8 @@ Partial Public Class Form1
         Dim item As ListViewItem
         Try
 
-            ' The path comes from column 2 here, not column 1 as in the trusted list.
-            AA02 = QuarantineListView.SelectedItems(0).SubItems(2).Text.Trim
+            ' The path comes from column 2 here, not column 1 as in the event list.
+            AA02 = LogListView.SelectedItems(0).SubItems(2).Text.Trim
 
             If AA02.LastIndexOf("→") > 0 = True Then
                 AA03 = AA02.Split("→")
@@ -294,8 +294,8 @@ Partial Public Class Form1
             End If
 
 
-            For Each item In QuarantineListView.SelectedItems
-                QuarantineListView.Items.Remove(item)
+            For Each item In LogListView.SelectedItems
+                LogListView.Items.Remove(item)
             Next
         Catch ex As Exception
 
@@ -375,13 +375,13 @@ Partial Public Class Form1
 
                 ' The marker is set while the form is restored and cleared afterwards. Handlers
                 ' raised by Show or the WindowState change run while it is set.
-                LastStatusText = "页面菜单事件"
+                TrayRestoreMarker = "页面菜单事件"
                 Me.ShowInTaskbar = True '任务栏恢复显示     
                 ' The form must be visible before its state is set back to Normal.
                 Me.Show() '显示当前窗体           
                 Me.WindowState = FormWindowState.Normal '窗体状态改为正常              
                 IsHidden = False  '将IsHidden赋值为false
-                LastStatusText = ""
+                TrayRestoreMarker = ""
             End If
         Catch ex As Exception
         End Try

@@ -16,17 +16,17 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         _configDirectory = Application.StartupPath
-        IniValue = Application.StartupPath & "\server.ini"
+        ServerIniPath = Application.StartupPath & "\server.ini"
         Try
             ' ML holds the folders joined with "|", the form RemoveSelectedWatch writes.
-            _logFilePath = GetINI("监控目录", "ML", "", IniValue)
-            For Each folder As String In _logFilePath.Split("|"c)
+            _watchedFolders = GetINI("监控目录", "ML", "", ServerIniPath)
+            For Each folder As String In _watchedFolders.Split("|"c)
                 If folder <> "" Then ListBox监控目录.Items.Add(folder)
             Next
-            CheckBox改名保护.Checked = GetINI("setup", "protect", "", IniValue) = "Enabled"
-            CheckBox开机运行.Checked = GetINI(DecodeString(3978), DecodeString(4000), "", IniValue) = DecodeString(4012)
-            CheckBox包含子目录.Checked = GetINI(DecodeString(4364), DecodeString(4392), "", IniValue) = DecodeString(4402)
-            CheckBox木马特征.Checked = GetINI(DecodeString(4614), DecodeString(4642), "", IniValue) = DecodeString(4664)
+            CheckBox改名保护.Checked = GetINI("setup", "protect", "", ServerIniPath) = "Enabled"
+            CheckBox开机运行.Checked = GetINI(DecodeString(3978), DecodeString(4000), "", ServerIniPath) = DecodeString(4012)
+            CheckBox包含子目录.Checked = GetINI(DecodeString(4364), DecodeString(4392), "", ServerIniPath) = DecodeString(4402)
+            CheckBox木马特征.Checked = GetINI(DecodeString(4614), DecodeString(4642), "", ServerIniPath) = DecodeString(4664)
         Catch ex As Exception
         End Try
         Try
@@ -107,14 +107,14 @@ Partial Public Class Form1
             For Each file As String In IO.Directory.GetFiles(Application.StartupPath & "\Data\Log", "*.txt")
                 ListBox日志列表.Items.Add(IO.Path.GetFileName(file))
             Next
-            QuarantineListView.Items.Clear()
+            LogListView.Items.Clear()
             For Each row As DataRow In accessdb.读取数据库("select ID,操作类型,路径,操作用户,时间 from 操作日志表 order by 时间 desc").Rows
                 Dim item As New ListViewItem(row("ID").ToString())
                 item.SubItems.Add(row("操作类型").ToString())
                 item.SubItems.Add(row("路径").ToString())
                 item.SubItems.Add(row("操作用户").ToString())
                 item.SubItems.Add(row("时间").ToString())
-                QuarantineListView.Items.Add(item)
+                LogListView.Items.Add(item)
             Next
         Catch ex As Exception
         End Try
@@ -133,9 +133,9 @@ Partial Public Class Form1
             If MsgBox("确定要删除所有目录吗?", MsgBoxStyle.YesNo, "操作提示") = MsgBoxResult.Yes Then
                 停止监控()
                 ListBox监控目录.Items.Clear()
-                _logFilePath = ""
-                WriteINI("监控目录", "N", "", IniValue)
-                WriteINI("监控目录", "ML", _logFilePath, IniValue)
+                _watchedFolders = ""
+                WriteINI("监控目录", "N", "", ServerIniPath)
+                WriteINI("监控目录", "ML", _watchedFolders, ServerIniPath)
                 Button停止监控.Enabled = False
                 Button开始监控.Enabled = True
                 Button删除选中.Enabled = False

@@ -16,11 +16,11 @@ Partial Public Class Form1
 
     Public Sub New()
         _eventCounter = 0
-        _logFilePath = ""
+        _watchedFolders = ""
         NetworkCardNumber = ""
         _currentPath = ""
-        _pendingFiles = New ArrayList
-        _fileCount = 0
+        _watchers = New ArrayList
+        _watcherCount = 0
         SmtpUrl = ""
         smtpPort = 25
         mailuser = ""
@@ -65,16 +65,16 @@ Partial Public Class Form1
         HttpUrl = MemoryHelper.DecodeString(3024) & _processName & _kernelDllPath & MemoryHelper.DecodeString(3036)
         _changeCount = 0
         _configDirectory = ""
-        _cpuUsageText = ""
-        _iisStatusText = ""
-        LastStatusText = ""
-        _cpuPercent = 0
+        _openedLogPath = ""
+        _acceptedQqText = ""
+        TrayRestoreMarker = ""
+        _reportedEventCount = 0
         ' One counter slot per logical processor; the upper bound is ProcessorCount - 1.
         _cpuCounters = New PerformanceCounter(Environment.ProcessorCount - 1) {}
-        _lastLogRecord = GetObject(MemoryHelper.DecodeString(3048))
+        _wmi = GetObject(MemoryHelper.DecodeString(3048))
         _cpuSampleIndex = 0
         _shutdownHour = 0
-        _iisRestartMinute = 0
+        _trojansFound = 0
         _filesScanned = 0
 
         InitializeComponent() '初始化相关数据
@@ -226,7 +226,7 @@ Partial Public Class Form1
                 newItem.BackColor = Color.Red
             End If
 
-            TrustedListView.Items.Add(newItem)
+            EventListView.Items.Add(newItem)
 
 
 
@@ -265,8 +265,8 @@ Partial Public Class Form1
                         监控(folder)
                         ' The INI value holds all folders joined with a separator, so the whole
                         ' accumulated list is rewritten each time.
-                        _logFilePath = _logFilePath & folder & MemoryHelper.DecodeString(3786)
-                        WriteINI(MemoryHelper.DecodeString(3792), MemoryHelper.DecodeString(3814), _logFilePath, IniValue)
+                        _watchedFolders = _watchedFolders & folder & MemoryHelper.DecodeString(3786)
+                        WriteINI(MemoryHelper.DecodeString(3792), MemoryHelper.DecodeString(3814), _watchedFolders, ServerIniPath)
                         ' The new folder is already watched through 监控, so Start is disabled and
                         ' Stop enabled.
                         Button开始监控.Enabled = False
@@ -283,11 +283,11 @@ Partial Public Class Form1
         Try
             If CheckBox开机运行.Checked Then
                 My.Computer.Registry.SetValue(MemoryHelper.DecodeString(3822), MemoryHelper.DecodeString(3954), Application.ExecutablePath)
-                WriteINI(MemoryHelper.DecodeString(3978), MemoryHelper.DecodeString(4000), MemoryHelper.DecodeString(4012), IniValue)
+                WriteINI(MemoryHelper.DecodeString(3978), MemoryHelper.DecodeString(4000), MemoryHelper.DecodeString(4012), ServerIniPath)
             Else
                 ' Unchecking writes an empty value instead of removing the registry entry.
                 My.Computer.Registry.SetValue(MemoryHelper.DecodeString(4024), MemoryHelper.DecodeString(4156), "")
-                WriteINI(MemoryHelper.DecodeString(4180), MemoryHelper.DecodeString(4202), MemoryHelper.DecodeString(4214), IniValue)
+                WriteINI(MemoryHelper.DecodeString(4180), MemoryHelper.DecodeString(4202), MemoryHelper.DecodeString(4214), ServerIniPath)
             End If
         Catch ex As Exception
 
@@ -296,9 +296,9 @@ Partial Public Class Form1
 
     Private Sub 删除选中ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 删除选中ToolStripMenuItem.Click
         Try
-            For Each selectedItem As ListViewItem In TrustedListView.SelectedItems
+            For Each selectedItem As ListViewItem In EventListView.SelectedItems
                 ' Only the on-screen list is affected; database rows stay.
-                TrustedListView.Items.Remove(selectedItem)
+                EventListView.Items.Remove(selectedItem)
             Next
         Catch ex As Exception
 
@@ -308,7 +308,7 @@ Partial Public Class Form1
     Private Sub 打开目录ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 打开目录ToolStripMenuItem.Click
         Try
             ' With no selection this throws, and the Catch ignores it.
-            Dim itemPath As String = TrustedListView.SelectedItems(0).SubItems(1).Text
+            Dim itemPath As String = EventListView.SelectedItems(0).SubItems(1).Text
             ' For a rename entry holding an old→new pair, the text after the first arrow is used.
             If itemPath.LastIndexOf(MemoryHelper.DecodeString(4228)) > 0 Then
                 Dim parts As String() = itemPath.Split("→"c)
@@ -325,7 +325,7 @@ Partial Public Class Form1
 
     Private Sub 查看内容ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 查看内容ToolStripMenuItem.Click
         Try
-            Dim itemPath As String = TrustedListView.SelectedItems(0).SubItems(1).Text
+            Dim itemPath As String = EventListView.SelectedItems(0).SubItems(1).Text
             If itemPath.LastIndexOf(MemoryHelper.DecodeString(4288)) > 0 Then
                 Dim parts As String() = itemPath.Split("→"c)
                 itemPath = parts(1)
@@ -350,9 +350,9 @@ Partial Public Class Form1
     Private Sub CheckBox包含子目录_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox包含子目录.Click
         Try
             If CheckBox包含子目录.Checked Then
-                WriteINI(MemoryHelper.DecodeString(4364), MemoryHelper.DecodeString(4392), MemoryHelper.DecodeString(4402), IniValue)
+                WriteINI(MemoryHelper.DecodeString(4364), MemoryHelper.DecodeString(4392), MemoryHelper.DecodeString(4402), ServerIniPath)
             Else
-                WriteINI(MemoryHelper.DecodeString(4414), MemoryHelper.DecodeString(4442), MemoryHelper.DecodeString(4452), IniValue)
+                WriteINI(MemoryHelper.DecodeString(4414), MemoryHelper.DecodeString(4442), MemoryHelper.DecodeString(4452), ServerIniPath)
             End If
         Catch ex As Exception
 
@@ -371,21 +371,21 @@ Partial Public Class Form1
             If CheckBox木马特征.Checked Then
                 ' The option can stay checked only when a mail recipient is set.
                 If 收件人.ToString <> "" Then
-                    WriteINI(MemoryHelper.DecodeString(4614), MemoryHelper.DecodeString(4642), MemoryHelper.DecodeString(4664), IniValue)
+                    WriteINI(MemoryHelper.DecodeString(4614), MemoryHelper.DecodeString(4642), MemoryHelper.DecodeString(4664), ServerIniPath)
                 Else
                     If MsgBox(MemoryHelper.DecodeString(4676), MsgBoxStyle.YesNo, MemoryHelper.DecodeString(4714)) = MsgBoxResult.Yes Then
                         Dim mailForm As New Emai()
                         mailForm.Show()
                     Else
                         CheckBox木马特征.Checked = False
-                        WriteINI(MemoryHelper.DecodeString(4732), MemoryHelper.DecodeString(4760), MemoryHelper.DecodeString(4782), IniValue)
+                        WriteINI(MemoryHelper.DecodeString(4732), MemoryHelper.DecodeString(4760), MemoryHelper.DecodeString(4782), ServerIniPath)
                     End If
                     ' Both prompt branches end unchecked, so after configuring mail the user has
                     ' to tick the box again.
                     CheckBox木马特征.Checked = False
                 End If
             Else
-                WriteINI(MemoryHelper.DecodeString(4796), MemoryHelper.DecodeString(4824), MemoryHelper.DecodeString(4846), IniValue)
+                WriteINI(MemoryHelper.DecodeString(4796), MemoryHelper.DecodeString(4824), MemoryHelper.DecodeString(4846), ServerIniPath)
             End If
         Catch ex As Exception
 

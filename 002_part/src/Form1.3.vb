@@ -19,9 +19,9 @@ Partial Public Class Form1
             If CheckBox改名保护.Checked = True Then
                 ' Key "protect" in section "setup" holds "Enabled" when checked and "CheckState"
                 ' when unchecked.
-                WriteINI("setup", "protect", "Enabled", IniValue)
+                WriteINI("setup", "protect", "Enabled", ServerIniPath)
             Else
-                WriteINI("setup", "protect", "CheckState", IniValue)
+                WriteINI("setup", "protect", "CheckState", ServerIniPath)
             End If
         Catch ex
         End Try

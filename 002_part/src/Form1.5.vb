@@ -86,14 +86,14 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub OpenForm22(ByVal m As Object, ByVal e As System.EventArgs) Handles Button监控后缀.Click
+    Private Sub OpenMonitorSettings(ByVal m As Object, ByVal e As System.EventArgs) Handles Button监控后缀.Click
         Dim d As New Form2
         d.Show()
     End Sub
 
     Private Sub ClearListItems(ByVal m As Object, ByVal s As System.EventArgs) Handles Button清空记录.Click
         Try
-            TrustedListView.Items.Clear()
+            EventListView.Items.Clear()
         Catch ex As Exception
         End Try
     End Sub
@@ -113,7 +113,7 @@ Partial Public Class Form1
 
     Private Sub ResetAlertTimer(ByVal m As Object, ByVal s As System.EventArgs) Handles Timer1.Tick
         Try
-            sw = 0
+            _recentEvent = 0
             Timer1.Enabled = False
         Catch ex As Exception
         End Try
@@ -146,7 +146,7 @@ Partial Public Class Form1
                     If Not System.IO.Directory.Exists(ListBox监控目录.Items(i).ToString) Then
                         MessageBox.Show(DecodeString(10102), DecodeString(10126), MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else
-                        _logFilePath = _logFilePath + ListBox监控目录.Items(i).ToString + DecodeString(10138)
+                        _watchedFolders = _watchedFolders + ListBox监控目录.Items(i).ToString + DecodeString(10138)
                         监控(ListBox监控目录.Items(i).ToString)
                     End If
                 End If
@@ -157,16 +157,16 @@ Partial Public Class Form1
 
     Public Sub 停止监控()
         Try
-            ' _fileCount must equal the number of watchers in _pendingFiles, because this loop
+            ' _watcherCount must equal the number of watchers in _watchers, because this loop
             ' indexes by it.
-            For i As Integer = 0 To _fileCount - 1
-                Dim OOO As Object = _pendingFiles(i)
+            For i As Integer = 0 To _watcherCount - 1
+                Dim OOO As Object = _watchers(i)
                 CallByName(OOO, DecodeString(10144), CallType.Method)
             Next
             ToolStripStatusLabel监控状态.Text = DecodeString(10162) & ListBox监控目录.Items.Count & DecodeString(10194)
             ' Both are reset together so the next start counts from zero.
-            _fileCount = 0
-            _pendingFiles.Clear()
+            _watcherCount = 0
+            _watchers.Clear()
             雷达效果1.Visible = False
             雷达效果.Visible = False
         Catch ex As Exception
@@ -184,9 +184,9 @@ Partial Public Class Form1
             ' The handlers fill the window's list, show balloons and start its timers, so the
             ' events are raised on the window's thread.
             mwatch.SynchronizingObject = Me
-            _pendingFiles.Add(mwatch)
-            _fileCount = _fileCount + 1
-            ToolStripStatusLabel监控状态.Text = DecodeString(10202) & _fileCount & DecodeString(10232)
+            _watchers.Add(mwatch)
+            _watcherCount = _watcherCount + 1
+            ToolStripStatusLabel监控状态.Text = DecodeString(10202) & _watcherCount & DecodeString(10232)
             If CheckBox包含子目录.Checked Then
                 mwatch.IncludeSubdirectories = True
             Else
@@ -208,9 +208,9 @@ Partial Public Class Form1
     ''' Scans a renamed file with a monitored suffix for signatures, then logs the rename unless it
     ''' is excluded.
     ''' </summary>
-    Public Sub 更名文件(ByVal source As Object, ByVale As System.IO.RenamedEventArgs)
+    Public Sub 更名文件(ByVal source As Object, ByVal e As System.IO.RenamedEventArgs)
         Dim pp As Integer = 0
-        Dim path As String = ByVale.FullPath.ToString
+        Dim path As String = e.FullPath.ToString
         Dim jkj As String = ""
         Try
             ' Trusted files skip the signature scan but still reach the rename logging below.
@@ -253,9 +253,9 @@ Partial Public Class Form1
                             NotifyIcon1.ShowBalloonTip(2000)
                             jkj = DecodeString(10308)
                             添加(DecodeString(10316), path, jkj)
-                            ' Timer1 clears sw and disables itself on its next tick.
+                            ' Timer1 clears _recentEvent and disables itself on its next tick.
                             Timer1.Enabled = True
-                            sw = 1
+                            _recentEvent = 1
                             If CheckBox改名保护.Checked Then
                                 File.Move(path, path & DecodeString(10324) & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & DecodeString(10336))
                                 path = path & DecodeString(10348) & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & DecodeString(10360)
@@ -280,7 +280,7 @@ Partial Public Class Form1
             ' A path containing any exclusion entry is ignored.
             If Not 过虑列表no.ToString = "" Then
                 For ih As Integer = 0 To gffd.Length - 1
-                    If ByVale.FullPath.ToLower.Contains(gffd(ih).ToString.ToLower) Then
+                    If e.FullPath.ToLower.Contains(gffd(ih).ToString.ToLower) Then
                         pp = 1
                         Exit Sub
                     End If
@@ -294,18 +294,18 @@ Partial Public Class Form1
             If Not 过虑列表.ToString = "" And pp = 0 Then
                 For aa As Integer = 0 To dfj.Length - 1
                     If Not dfj(aa).ToString = "" Then
-                        If ByVale.FullPath.ToLower.Contains(dfj(aa).ToString.ToLower) Then
-                            添加(DecodeString(10372), ByVale.OldFullPath & DecodeString(10380) & ByVale.FullPath.ToString, jkj)
+                        If e.FullPath.ToLower.Contains(dfj(aa).ToString.ToLower) Then
+                            添加(DecodeString(10372), e.OldFullPath & DecodeString(10380) & e.FullPath.ToString, jkj)
                             Timer1.Enabled = True
-                            sw = 1
+                            _recentEvent = 1
                             Return
                         End If
                     End If
                 Next
             Else
-                添加(DecodeString(10390), ByVale.OldFullPath & DecodeString(10398) & ByVale.FullPath.ToString, jkj)
+                添加(DecodeString(10390), e.OldFullPath & DecodeString(10398) & e.FullPath.ToString, jkj)
                 Timer1.Enabled = True
-                sw = 1
+                _recentEvent = 1
                 Return
             End If
         Catch ex As Exception

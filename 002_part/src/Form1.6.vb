@@ -7,12 +7,12 @@ Imports System.ServiceProcess
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim sw As Integer
+    Dim _recentEvent As Integer
 
-    Sub 新建文件(ByVal source As Object, ByVale As System.IO.FileSystemEventArgs)
+    Sub 新建文件(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
         Try
             Dim plfc As Integer = 0
-            Dim tjdz As String = ByVale.FullPath.ToString
+            Dim tjdz As String = e.FullPath.ToString
             Dim btfc, zj As String
             btfc = ""
             zj = ""
@@ -69,7 +69,7 @@ Partial Public Class Form1
                             btfc = "检测到ASP木马#drop"
                             添加("(asp木马)", tjdz, btfc)
                             Timer1.Enabled = True
-                            sw = 1
+                            _recentEvent = 1
                             If CheckBox改名保护.Checked = True Then
                                 ' The suffix joins the year, hour, minute, second and millisecond
                                 ' without padding. The month and day are not part of it.
@@ -101,7 +101,7 @@ Partial Public Class Form1
             Dim lb_no = 过虑列表no.Split("|"c)
             If 过虑列表no.ToString <> "" Then
                 For i As Integer = 0 To lb_no.Length - 1
-                    Dim c = ByVale.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
+                    Dim c = e.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
                     If c = True Then
                         plfc = 1
                         Exit Sub
@@ -116,42 +116,42 @@ Partial Public Class Form1
             If 过虑列表.ToString <> "" And plfc = 0 Then
                 For i As Integer = 0 To lb.Length - 1
                     If lb(i).ToString <> "" Then
-                        If ByVale.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
+                        If e.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
                             ' Paths containing these two names, in any case, are never logged here.
-                            If ByVale.FullPath.ToLower.Contains("regedit.exe") = True Or ByVale.FullPath.ToLower.Contains("d0.exe") = True Then
+                            If e.FullPath.ToLower.Contains("regedit.exe") = True Or e.FullPath.ToLower.Contains("d0.exe") = True Then
                             Else
-                                添加("(剑儿木马)", ByVale.FullPath.ToString, btfc)
+                                添加("(剑儿木马)", e.FullPath.ToString, btfc)
                                 Timer1.Enabled = True
-                                sw = 1
+                                _recentEvent = 1
                                 Exit Sub
                             End If
                         End If
                     End If
                 Next
             Else
-                添加("(新建文件)", ByVale.FullPath.ToString, btfc)
+                添加("(新建文件)", e.FullPath.ToString, btfc)
                 Timer1.Enabled = True
-                sw = 1
+                _recentEvent = 1
             End If
         Catch ex As Exception
         End Try
     End Sub
     ''' <summary>
-    ''' Handler for changed files. It follows the same scan and filter rules as 新建文件, gated by sw.
+    ''' Handler for changed files. It follows the same scan and filter rules as 新建文件, gated by _recentEvent.
     ''' </summary>
-    Sub 修改文件(ByVal source As Object, ByVale As System.IO.FileSystemEventArgs)
-        Dim tjbh As String = ByVale.FullPath.ToString
+    Sub 修改文件(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
+        Dim tjbh As String = e.FullPath.ToString
         Try
-            ' Every second Changed event resets sw to 0, and the scan below runs only while sw is
-            ' 0. Any logged create, change or delete sets sw to 1, so the change events right
+            ' Every second Changed event resets _recentEvent to 0, and the scan below runs only while _recentEvent is
+            ' 0. Any logged create, change or delete sets _recentEvent to 1, so the change events right
             ' after a logged event are skipped.
             _changeCount = _changeCount + 1
             If _changeCount > 1 Then
                 _changeCount = 0
-                sw = 0
+                _recentEvent = 0
             End If
             Dim plfc As Integer = 0
-            If sw = 0 Then
+            If _recentEvent = 0 Then
 
                 Dim btfc As String
                 btfc = ""
@@ -196,7 +196,7 @@ Partial Public Class Form1
                                 btfc = "检测到ASP木马#drop"
                                 添加("(asp木马)", tjbh, btfc)
                                 Timer1.Enabled = True
-                                sw = 1
+                                _recentEvent = 1
                                 If CheckBox改名保护.Checked = True Then
                                     System.IO.File.Move(tjbh, tjbh & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护")
                                     tjbh = tjbh & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护"
@@ -217,7 +217,7 @@ Partial Public Class Form1
                 Dim lb_no = 过虑列表no.Split("|"c)
                 If 过虑列表no.ToString <> "" Then
                     For i As Integer = 0 To lb_no.Length - 1
-                        Dim c = ByVale.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
+                        Dim c = e.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
                         If c = True Then
                             plfc = 1
                             Exit Sub
@@ -229,10 +229,10 @@ Partial Public Class Form1
                     For i As Integer = 0 To lb.Length - 1
 
                         If lb(i).ToString <> "" Then
-                            If ByVale.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
+                            If e.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
                                 添加("(剑儿木马)", tjbh, btfc)
                                 Timer1.Enabled = True
-                                sw = 1
+                                _recentEvent = 1
                                 Exit Sub
                             End If
                         End If
@@ -241,7 +241,7 @@ Partial Public Class Form1
                 Else
                     添加("(修改文件)", tjbh, btfc)
                     Timer1.Enabled = True
-                    sw = 1
+                    _recentEvent = 1
                 End If
             End If
         Catch ex As Exception
@@ -250,14 +250,14 @@ Partial Public Class Form1
     ''' <summary>
     ''' Handler for deleted files. There is no signature scan, only the path filters.
     ''' </summary>
-    Sub 删除文件(ByVal source As Object, ByVale As System.IO.FileSystemEventArgs)
+    Sub 删除文件(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
         Try
             Dim lb = 过虑列表.Split("|"c)
             Dim lb_no = 过虑列表no.Split("|"c)
             Dim plfc As Integer = 0
             If 过虑列表no.ToString <> "" Then
                 For i As Integer = 0 To lb_no.Length - 1
-                    Dim c = ByVale.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
+                    Dim c = e.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
                     If c = True Then
                         plfc = 1
                         Exit Sub
@@ -268,18 +268,18 @@ Partial Public Class Form1
             If 过虑列表.ToString <> "" Then
                 For i As Integer = 0 To lb.Length - 1
                     If lb(i).ToString <> "" Then
-                        If ByVale.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
-                            添加("(删除文件)", ByVale.FullPath.ToString, "")
+                        If e.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
+                            添加("(删除文件)", e.FullPath.ToString, "")
                             Timer1.Enabled = True
-                            sw = 1
+                            _recentEvent = 1
                             Exit Sub
                         End If
                     End If
                 Next
             Else
-                添加("(删除文件)", ByVale.FullPath.ToString, "")
+                添加("(删除文件)", e.FullPath.ToString, "")
                 Timer1.Enabled = True
-                sw = 1
+                _recentEvent = 1
             End If
         Catch ex As Exception
         End Try
@@ -289,10 +289,10 @@ Partial Public Class Form1
         Try
             Dim sddb, psh As String
             sddb = ListBox监控目录.Text
-            ' Stops every watcher in _pendingFiles whose path equals the selected folder. Members
+            ' Stops every watcher in _watchers whose path equals the selected folder. Members
             ' are bound at run time.
-            For i As Integer = 0 To _fileCount - 1
-                Dim fd As Object = _pendingFiles(i)
+            For i As Integer = 0 To _watcherCount - 1
+                Dim fd As Object = _watchers(i)
                 If fd.path = sddb Then
                     fd.Dispose()
                 End If
@@ -300,21 +300,21 @@ Partial Public Class Form1
             ' With nothing selected, SelectedIndex is -1 and this throws. The Catch then leaves
             ' the settings file unchanged.
             ListBox监控目录.Items.RemoveAt(ListBox监控目录.SelectedIndex)
-            _logFilePath = ""
+            _watchedFolders = ""
             ' Rebuilds the list with a trailing "|", e.g. "C:\a|D:\b|", the form the settings file
             ' holds.
             For i As Integer = 0 To (ListBox监控目录.Items.Count - 1)
                 psh = ListBox监控目录.Items(i).ToString
-                _logFilePath = _logFilePath + psh + "|"
+                _watchedFolders = _watchedFolders + psh + "|"
             Next
 
             ' N is blanked and ML is rewritten with the remaining folders.
-            WriteINI("监控目录", "N", "", IniValue)
+            WriteINI("监控目录", "N", "", ServerIniPath)
 
-            WriteINI("监控目录", "ML", _logFilePath, IniValue)
+            WriteINI("监控目录", "ML", _watchedFolders, ServerIniPath)
             ' An empty list leaves nothing to stop, remove or clear, so only the start button
             ' stays enabled.
-            If _logFilePath = "" Then
+            If _watchedFolders = "" Then
                 Button停止监控.Enabled = False
                 Button开始监控.Enabled = True
                 Button删除选中.Enabled = False

@@ -25,7 +25,7 @@ Partial Public Class Form1
                 ' appended to and never read.
                 If 是否存在对应文件 = True Then
                     ' A missing key, as in the bare "[Data]" an Else branch below writes, reads
-                    ' as False, so the later settings and StartMonitorThread still run.
+                    ' as False, so the later settings and StartMemoryCpuThread still run.
                     Me.IisRestartEnabled = CBool(GetINI("Data", "enable", "False", _configDirectory & "\data\config\iisautorestart.ini"))
                     Me.IisRestartHour = GetINI("Data", "hour", "", _configDirectory & "\data\config\iisautorestart.ini")
                     Me.IisRestartMinute = GetINI("Data", "minute", "", _configDirectory & "\data\config\iisautorestart.ini")
@@ -85,9 +85,9 @@ Partial Public Class Form1
                     CheckBox_关闭WscriptShell.Checked = False
                     CheckBox_关闭shellapplication.Checked = False
                 End If
-                ' The monitor thread is started again each time this tab is selected, but only
+                ' The memory and CPU thread is started again each time this tab is selected, but only
                 ' after every setting above has loaded.
-                StartMonitorThread(Nothing, Nothing)
+                StartMemoryCpuThread(Nothing, Nothing)
                 SystemHelpers.获取硬盘序列号()
                 SystemHelpers.读取windows远程3389端口()
             End If
@@ -120,7 +120,7 @@ Partial Public Class Form1
             logname = logary(0).ToString & ".txt"
 
             path = Application.StartupPath & "\Data\Log\" & logname
-            _cpuUsageText = path
+            _openedLogPath = path
             GroupBox4.Text = logname & "----在表格内右键复制或者按Ctrl+C都可以复制表格中行到剪切板"
 
             Dim openFileDialog As New OpenFileDialog
@@ -129,7 +129,7 @@ Partial Public Class Form1
             logcontent = String.Empty
             If path.ToString = "" Then
                 MsgBox("没有文件", MsgBoxStyle.OkOnly)
-                _memoryThread.Abort()
+                _logLoadThread.Abort()
                 Exit Sub
             End If
             Dim counter As Integer = 0
@@ -139,7 +139,7 @@ Partial Public Class Form1
             End Using
             logcontent = DealWithBlank(logcontent)
             ListBox日志列表.Enabled = True
-            _memoryThread.Abort()
+            _logLoadThread.Abort()
         Catch ex As Exception
 
         End Try
@@ -175,7 +175,7 @@ Partial Public Class Form1
         Try
 
             ListBox日志列表.Enabled = True
-            _memoryThread.Abort()
+            _logLoadThread.Abort()
         Catch ex As Exception
 
         End Try
@@ -187,11 +187,11 @@ Partial Public Class Form1
             ' digits, 96–105 numpad digits, and 8, 45 and 46 are Backspace, Insert and Delete.
             If e.KeyValue > 47 And e.KeyValue < 58 Or e.KeyValue > 95 And e.KeyValue < 106 Or e.KeyValue = 8 Or e.KeyValue = 45 Or e.KeyValue = 46 Then
                 ' This keeps the last accepted value for the revert below.
-                _iisStatusText = QQ.Text
+                _acceptedQqText = QQ.Text
             Else
                 ' This runs on KeyUp, after the character is already in the box, so any other key
                 ' puts back the last accepted text.
-                QQ.Text = _iisStatusText
+                QQ.Text = _acceptedQqText
                 QQ.Focus()
             End If
         Catch ex As Exception
@@ -252,12 +252,12 @@ Partial Public Class Form1
                 If My.Computer.FileSystem.FileExists(fpath) = False Then '检查是否存在文件
                     FI = New FileInfo(fpath)  '我只是给文件路径，让它创建文件
                     fstreamWriter = FI.CreateText()
-                    For i As Integer = 0 To TrustedListView.Items.Count - 1
+                    For i As Integer = 0 To EventListView.Items.Count - 1
                         ' Only rows whose sub-items 1 to 3 are all non-empty are logged. A row
                         ' with fewer than four sub-items throws, which stops the export and the
                         ' exit.
-                        If TrustedListView.Items(i).SubItems(1).Text.ToString() <> "" And TrustedListView.Items(i).SubItems(2).Text.ToString() <> "" And TrustedListView.Items(i).SubItems(3).Text.ToString() <> "" Then
-                            fstreamWriter.WriteLine(String.Format("{0}----基于{1}--->{2}--->{3}", TrustedListView.Items(i).Text & "次危险操作", TrustedListView.Items(i).SubItems(1).Text & "初始化对象", TrustedListView.Items(i).SubItems(2).Text & "操作执行", TrustedListView.Items(i).SubItems(3).Text))
+                        If EventListView.Items(i).SubItems(1).Text.ToString() <> "" And EventListView.Items(i).SubItems(2).Text.ToString() <> "" And EventListView.Items(i).SubItems(3).Text.ToString() <> "" Then
+                            fstreamWriter.WriteLine(String.Format("{0}----基于{1}--->{2}--->{3}", EventListView.Items(i).Text & "次危险操作", EventListView.Items(i).SubItems(1).Text & "初始化对象", EventListView.Items(i).SubItems(2).Text & "操作执行", EventListView.Items(i).SubItems(3).Text))
                         End If
                     Next
                     fstreamWriter.Close()
@@ -270,9 +270,9 @@ Partial Public Class Form1
                     fstreamWriter = FI.CreateText()
                     fstreamWriter.WriteLine(fread)
 
-                    For i As Integer = 0 To TrustedListView.Items.Count - 1
-                        If TrustedListView.Items(i).SubItems(1).Text.ToString() <> "" And TrustedListView.Items(i).SubItems(2).Text.ToString() <> "" And TrustedListView.Items(i).SubItems(3).Text.ToString() <> "" Then
-                            fstreamWriter.WriteLine(String.Format("{0}----基于{1}--->{2}--->{3}", TrustedListView.Items(i).Text & "次危险操作", TrustedListView.Items(i).SubItems(1).Text & "初始化对象", TrustedListView.Items(i).SubItems(2).Text & "操作执行", TrustedListView.Items(i).SubItems(3).Text))
+                    For i As Integer = 0 To EventListView.Items.Count - 1
+                        If EventListView.Items(i).SubItems(1).Text.ToString() <> "" And EventListView.Items(i).SubItems(2).Text.ToString() <> "" And EventListView.Items(i).SubItems(3).Text.ToString() <> "" Then
+                            fstreamWriter.WriteLine(String.Format("{0}----基于{1}--->{2}--->{3}", EventListView.Items(i).Text & "次危险操作", EventListView.Items(i).SubItems(1).Text & "初始化对象", EventListView.Items(i).SubItems(2).Text & "操作执行", EventListView.Items(i).SubItems(3).Text))
                         End If
                     Next
                     fstreamWriter.Close()
@@ -322,12 +322,12 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub RelayClickOne(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 开始监控ToolStripMenuItem.Click
+    Private Sub StartMonitorFromTray(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 开始监控ToolStripMenuItem.Click
         ' Sender and event args are passed as Nothing, so the target handlers must not depend on
         ' them.
         Call OnStartMonitorClick(Nothing, Nothing)
     End Sub
-    Private Sub RelayClickTwo(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 停止监控ToolStripMenuItem.Click
+    Private Sub StopMonitorFromTray(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 停止监控ToolStripMenuItem.Click
         Call OnStopMonitorClick2(Nothing, Nothing)
     End Sub
 End Class

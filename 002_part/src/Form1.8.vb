@@ -22,8 +22,8 @@ Partial Public Class Form1
             a = ""
             a = a & "=====服务器上木马记录=====" & Now() & "<table width='100%' border='1'><tr><td>颜色</td><td>目录</td><td>木马名称</td><td>C-创建日期</td><td>CC-创建时长</td><td>M-修改日期</td><td>MC-修改时长</td></tr>"
 
-            For i As Integer = 0 To Me.TrustedListView.Items.Count - 1
-                a = a & "<tr><td bgcolor=" & Me.TrustedListView.Items(i).BackColor.ToString & ">" & "" & "</td><td>" & Me.TrustedListView.Items(i).Text & "</td><td>" & Me.TrustedListView.Items(i).SubItems(1).Text & "</td><td>" & Me.TrustedListView.Items(i).SubItems(2).Text & "</td><td>" & Me.TrustedListView.Items(i).SubItems(3).Text & "</td></tr>"
+            For i As Integer = 0 To Me.EventListView.Items.Count - 1
+                a = a & "<tr><td bgcolor=" & Me.EventListView.Items(i).BackColor.ToString & ">" & "" & "</td><td>" & Me.EventListView.Items(i).Text & "</td><td>" & Me.EventListView.Items(i).SubItems(1).Text & "</td><td>" & Me.EventListView.Items(i).SubItems(2).Text & "</td><td>" & Me.EventListView.Items(i).SubItems(3).Text & "</td></tr>"
             Next
             mail.Body = "<table width='50%' border='0'><tr><td bgcolor='#99ccff'>" & a & "</td></tr></table>"
             mail.MailServerUserName = mailuser
@@ -50,22 +50,22 @@ Partial Public Class Form1
 
 
     Public Sub 发送邮件2()
-        If _cpuPercent <> TrustedListView.Items.Count Then
+        If _reportedEventCount <> EventListView.Items.Count Then
             If SmtpUrl.ToString <> "" And smtpPort.ToString <> "" And mailuser.ToString <> "" And maipass.ToString <> "" And _activationCode = seri And 注册 <> "试用版" Then
                 Dim tr2 As String
                 tr2 = Me.ToolStripStatusLabel监控状态.Text
                 Me.ToolStripStatusLabel监控状态.Text = "正在发送邮件.."
                 发送邮件()
-                _cpuPercent = TrustedListView.Items.Count
+                _reportedEventCount = EventListView.Items.Count
                 Me.ToolStripStatusLabel监控状态.Text = tr2
             End If
         End If
     End Sub
 
-    Private Sub OnRefreshRequested(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem4.Click
+    Private Sub RemoveWatchFromMenu(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem4.Click
         Call RemoveSelectedWatch(Nothing, Nothing)
     End Sub
-    Private Sub OnScanRequested(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem5.Click
+    Private Sub StopMonitorFromMenu(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem5.Click
         Call OnStopMonitorClick2(Nothing, Nothing)
     End Sub
 
@@ -79,13 +79,13 @@ Partial Public Class Form1
     End Sub
     Public Sub 每天发邮件()
         Try
-            If _cpuPercent <> TrustedListView.Items.Count Then
+            If _reportedEventCount <> EventListView.Items.Count Then
                 If SmtpUrl.ToString <> "" And smtpPort.ToString <> "" And mailuser.ToString <> "" And maipass.ToString <> "" And _activationCode = dtseri And 注册 <> "试用版" Then
                     ' The count is taken as reported only when the mail goes out, at the set minute.
                     If Now.Hour = CInt(邮件时) And Now.Minute = CInt(邮件分) Then
                         发送邮件()
                         Timer每天时间.Enabled = False
-                        _cpuPercent = TrustedListView.Items.Count
+                        _reportedEventCount = EventListView.Items.Count
                     End If
                 End If
             End If
@@ -93,9 +93,9 @@ Partial Public Class Form1
             '异常处理
         End Try
     End Sub
-    Private Sub OnMaintenanceTick(ByVal sender As Object, ByVal e As EventArgs) Handles Button重启IIS.Click
+    Private Sub OnRestartIisClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button重启IIS.Click
         Try
-            Call OnRestartServiceClick(Nothing, Nothing)
+            Call OnStartIisClick(Nothing, Nothing)
         Catch ex As Exception
             '异常处理
         End Try
@@ -117,7 +117,7 @@ Partial Public Class Form1
             Dim CPUUsage As Integer = 0
             Dim strCPU1 As String = "Win32_PerfFormattedData_PerfOS_Processor.Name='_Total'"
             Dim strCPU As String = "ProcessorTime" & _cpuSampleIndex
-            CPUUsage = CInt(_lastLogRecord.Get(strCPU1)(strCPU1 & "." & strCPU & ".").PercentProcessorTime)
+            CPUUsage = CInt(_wmi.Get(strCPU1)(strCPU1 & "." & strCPU & ".").PercentProcessorTime)
             If CPUUsage > 0 Then
 
                 Me.ProgressBarCPU管理.Maximum = 100
@@ -145,7 +145,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub StartMonitorThread(ByVal sender As Object, ByVal e As EventArgs) Handles Button_其它安全工具_获取内存及CPU.Click
+    Private Sub StartMemoryCpuThread(ByVal sender As Object, ByVal e As EventArgs) Handles Button_其它安全工具_获取内存及CPU.Click
         Try
             _cpuThread = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf 内存管理a))
             _cpuThread.Start()
@@ -156,7 +156,7 @@ Partial Public Class Form1
 
     Private Sub OpenContainingFolder(ByVal sender As Object, ByVal e As EventArgs) Handles NotifyIcon1.BalloonTipClicked
         Try
-            If _currentPath <> "" And LastStatusText = "" Then
+            If _currentPath <> "" And TrayRestoreMarker = "" Then
                 If _currentPath.LastIndexOf("→") > 0 Then
                     Dim s() As String = _currentPath.Split("→"c)
                     _currentPath = s(1)
@@ -210,7 +210,7 @@ Partial Public Class Form1
             Dim filePath As String
             Dim viewer As 查看内容
             Dim addr As String
-            addr = Me.QuarantineListView.SelectedItems(0).SubItems(2).Text
+            addr = Me.LogListView.SelectedItems(0).SubItems(2).Text
             If addr.LastIndexOf("→") > 0 Then
                 Dim s() As String = addr.Split("→"c)
                 addr = s(1)
@@ -230,7 +230,7 @@ Partial Public Class Form1
             Dim filePath As String
             Dim addr As String
             Dim linkpath As String
-            addr = Me.QuarantineListView.SelectedItems(0).SubItems(2).Text
+            addr = Me.LogListView.SelectedItems(0).SubItems(2).Text
             If addr.LastIndexOf("→") > 0 Then
                 Dim s() As String = addr.Split("→"c)
                 addr = s(1)
@@ -246,15 +246,15 @@ Partial Public Class Form1
     Private Sub RemoveSelectedItems(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem6.Click
         Try
             Dim li As System.Windows.Forms.ListViewItem
-            For Each li In Me.QuarantineListView.SelectedItems
-                Me.QuarantineListView.Items.Remove(li)
+            For Each li In Me.LogListView.SelectedItems
+                Me.LogListView.Items.Remove(li)
             Next
         Catch ex As Exception
             '异常处理
         End Try
     End Sub
 
-    Private Sub OnRunSignatureScan(ByVal sender As Object, ByVal e As EventArgs) Handles Timer暂停软件.Tick
+    Private Sub OnPauseTimerTick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer暂停软件.Tick
         Try
             Call OnStopMonitorClick2(Nothing, Nothing)
         Catch ex As Exception

@@ -17,7 +17,7 @@ Partial Public Class Form1
                 MsgBox(DecryptDES("密钥不一致", _desKey)) : Exit Sub
             End If
 
-            _iisRestartMinute = 0
+            _trojansFound = 0
             _filesScanned = 0
 
             ' The button caption doubles as the running or stopped state.
@@ -205,9 +205,9 @@ Partial Public Class Form1
                             Me.LB_查杀_结果.Items.Add(替换木马后面加上的内容 + 路径目录)
                             ' This counter holds the hits found in this run. It is reset each time the
                             ' start button is clicked.
-                            _iisRestartMinute = _iisRestartMinute + 1
+                            _trojansFound = _trojansFound + 1
                             Me.LB_查杀_发现木马.Visible = True
-                            Me.LB_查杀_发现木马.Text = "发现木马" & _iisRestartMinute & "个"
+                            Me.LB_查杀_发现木马.Text = "发现木马" & _trojansFound & "个"
                         End If
                         Me.PB_查杀_进度.Value = Me._filesScanned
                         Me.LB_查杀_等待查杀.Text = "共" & Me.LB_查杀_代查杀文件.Items.Count & "需要查杀，已查杀" & Me._filesScanned & "个"
@@ -224,7 +224,7 @@ Partial Public Class Form1
                 End Try
                 Thread.Sleep(500)
             Loop
-            Me.LB_查杀_状况.Text = "共查杀到" & _iisRestartMinute & "个木马文件！您可自行在要木马的目录中查找被我改的文件！"
+            Me.LB_查杀_状况.Text = "共查杀到" & _trojansFound & "个木马文件！您可自行在要木马的目录中查找被我改的文件！"
             Me.PB_查杀_查杀放大镜.Visible = False
             Me.BT_查杀_开始查杀.Text = "开始查杀"
             Me.Invoke(Sub() Me.LB_查杀_代查杀文件.Items.Clear())
@@ -284,7 +284,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub OnReservedEventOne(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles Me.Leave
+    Private Sub OnFormLeave(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles Me.Leave
         Try
         Catch ex As Exception
 
@@ -301,13 +301,13 @@ Partial Public Class Form1
     Private Sub OnOpenLinkClick(ByVal m As System.Object, ByVal as1 As System.EventArgs)
         Try
             ' Nothing is opened while the text is empty.
-            If _cpuUsageText <> "" Then System.Diagnostics.Process.Start(_cpuUsageText)
+            If _openedLogPath <> "" Then System.Diagnostics.Process.Start(_openedLogPath)
         Catch ex As Exception
 
         End Try
     End Sub
 
-    Private Sub OnReservedEventThree(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles ToolStripMenuItem_复制.Click
+    Private Sub OnCopyMenuClick(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles ToolStripMenuItem_复制.Click
         Try
         Catch ex As Exception
 
@@ -326,7 +326,7 @@ Partial Public Class Form1
     End Sub
 #Region "服务启动、停止"
     '启动IIS
-    Private Sub OnRestartServiceClick(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles Button启动IIS.Click
+    Private Sub OnStartIisClick(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles Button启动IIS.Click
         Try
             Dim myService As New ServiceProcess.ServiceController
             myService.ServiceName = "iisadmin"
@@ -361,7 +361,7 @@ Partial Public Class Form1
             ' The hour and minute settings are strings compared with the clock. The task runs on
             ' every tick that falls in the matching minute.
             If IisRestartEnabled = True And Now.Hour = IisRestartHour And Now.Minute = IisRestartMinute Then
-                OnMaintenanceTick(Nothing, Nothing)
+                OnRestartIisClick(Nothing, Nothing)
             End If
             If ServerRestartEnabled = True And Now.Hour = ServerRestartHour And Now.Minute = ServerRestartMinute Then
                 EncodingDetection.SystemHelpers.RunCommand("开始运行计划任务扫描")

@@ -170,12 +170,12 @@ Partial Class Form1
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog
         Me.Timer_每分 = New System.Windows.Forms.Timer(Me._components)
         Me.日志_Button删除日志 = New System.Windows.Forms.Button
-        Me.TrustedListView = New Form1.DoubleBufferListView
+        Me.EventListView = New Form1.DoubleBufferListView
         Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader(Lookups.MemoryHelper.DecodeString(23458))
         Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader(Lookups.MemoryHelper.DecodeString(23478))
         Me.ColumnHeader3 = New System.Windows.Forms.ColumnHeader(Lookups.MemoryHelper.DecodeString(23504))
         Me.ColumnHeader4 = New System.Windows.Forms.ColumnHeader(Lookups.MemoryHelper.DecodeString(23520))
-        Me.QuarantineListView = New Form1.DoubleBufferListView
+        Me.LogListView = New Form1.DoubleBufferListView
         Me.日志id = New System.Windows.Forms.ColumnHeader
         Me.日志_操作 = New System.Windows.Forms.ColumnHeader(Lookups.MemoryHelper.DecodeString(23538))
         Me.日志_路径 = New System.Windows.Forms.ColumnHeader(Lookups.MemoryHelper.DecodeString(23558))
@@ -322,7 +322,7 @@ Partial Class Form1
         Me.GroupBox2.Controls.Add(Me.雷达效果1)
         Me.GroupBox2.Controls.Add(Me.Button发送Email设置)
         Me.GroupBox2.Controls.Add(Me.版本)
-        Me.GroupBox2.Controls.Add(Me.TrustedListView)
+        Me.GroupBox2.Controls.Add(Me.EventListView)
         Me.GroupBox2.Controls.Add(Me.Button监控后缀)
         Me.GroupBox2.Controls.Add(Me.Button清空记录)
         Me.GroupBox2.Controls.Add(Me.Button停止监控)
@@ -820,7 +820,7 @@ Partial Class Form1
         Me.GroupBox4.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.GroupBox4.Controls.Add(Me.QuarantineListView)
+        Me.GroupBox4.Controls.Add(Me.LogListView)
         Me.GroupBox4.Location = New System.Drawing.Point(5, 42)
         Me.GroupBox4.Name = "GroupBox4"
         Me.GroupBox4.Size = New System.Drawing.Size(755, 441)
@@ -1732,23 +1732,23 @@ Partial Class Form1
         Me.日志_Button删除日志.Text = "删除日志"
         Me.日志_Button删除日志.UseVisualStyleBackColor = True
         '
-        'TrustedListView
+        'EventListView
         '
-        Me.TrustedListView.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.EventListView.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TrustedListView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader4})
-        Me.TrustedListView.ContextMenuStrip = Me.ContextMenuStrip1
-        Me.TrustedListView.FullRowSelect = True
-        Me.TrustedListView.GridLines = True
-        Me.TrustedListView.Location = New System.Drawing.Point(5, 67)
-        Me.TrustedListView.Name = "TrustedListView"
-        Me.TrustedListView.Size = New System.Drawing.Size(667, 385)
-        Me.TrustedListView.SmallImageList = Me.ImageList1
-        Me.TrustedListView.TabIndex = 11
-        Me.ToolTip1.SetToolTip(Me.TrustedListView, "增删改名,操作动作,更多日志请在日志中心查看")
-        Me.TrustedListView.UseCompatibleStateImageBehavior = False
-        Me.TrustedListView.View = System.Windows.Forms.View.Details
+        Me.EventListView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader4})
+        Me.EventListView.ContextMenuStrip = Me.ContextMenuStrip1
+        Me.EventListView.FullRowSelect = True
+        Me.EventListView.GridLines = True
+        Me.EventListView.Location = New System.Drawing.Point(5, 67)
+        Me.EventListView.Name = "EventListView"
+        Me.EventListView.Size = New System.Drawing.Size(667, 385)
+        Me.EventListView.SmallImageList = Me.ImageList1
+        Me.EventListView.TabIndex = 11
+        Me.ToolTip1.SetToolTip(Me.EventListView, "增删改名,操作动作,更多日志请在日志中心查看")
+        Me.EventListView.UseCompatibleStateImageBehavior = False
+        Me.EventListView.View = System.Windows.Forms.View.Details
         '
         'ColumnHeader1
         '
@@ -1770,21 +1770,21 @@ Partial Class Form1
         Me.ColumnHeader4.Text = "事件时间"
         Me.ColumnHeader4.Width = 120
         '
-        'QuarantineListView
+        'LogListView
         '
-        Me.QuarantineListView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.日志id, Me.日志_操作, Me.日志_路径, Me.日志_操作用户, Me.日志_时间})
-        Me.QuarantineListView.ContextMenuStrip = Me.ContextMenuStrip日志
-        Me.QuarantineListView.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.QuarantineListView.FullRowSelect = True
-        Me.QuarantineListView.GridLines = True
-        Me.QuarantineListView.Location = New System.Drawing.Point(3, 17)
-        Me.QuarantineListView.Name = "QuarantineListView"
-        Me.QuarantineListView.Size = New System.Drawing.Size(749, 421)
-        Me.QuarantineListView.SmallImageList = Me.ImageList1
-        Me.QuarantineListView.TabIndex = 12
-        Me.ToolTip1.SetToolTip(Me.QuarantineListView, "日志列表")
-        Me.QuarantineListView.UseCompatibleStateImageBehavior = False
-        Me.QuarantineListView.View = System.Windows.Forms.View.Details
+        Me.LogListView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.日志id, Me.日志_操作, Me.日志_路径, Me.日志_操作用户, Me.日志_时间})
+        Me.LogListView.ContextMenuStrip = Me.ContextMenuStrip日志
+        Me.LogListView.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LogListView.FullRowSelect = True
+        Me.LogListView.GridLines = True
+        Me.LogListView.Location = New System.Drawing.Point(3, 17)
+        Me.LogListView.Name = "LogListView"
+        Me.LogListView.Size = New System.Drawing.Size(749, 421)
+        Me.LogListView.SmallImageList = Me.ImageList1
+        Me.LogListView.TabIndex = 12
+        Me.ToolTip1.SetToolTip(Me.LogListView, "日志列表")
+        Me.LogListView.UseCompatibleStateImageBehavior = False
+        Me.LogListView.View = System.Windows.Forms.View.Details
         '
         '日志id
         '

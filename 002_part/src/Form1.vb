@@ -7,14 +7,14 @@ Partial Public Class Form1
 
     Public 过虑列表, 过虑列表no As String
     Private _iniLength As Integer
-    Private IniValue As String
-    Private _logFilePath As String
+    Private ServerIniPath As String
+    Private _watchedFolders As String
     Public 新建, 编辑, 删除, 重命名 As Boolean
     Private NetworkCardNumber As String
     Private IsHidden As Boolean
     Private _currentPath As String
-    Private _pendingFiles As ArrayList
-    Private _fileCount As Integer
+    Private _watchers As ArrayList
+    Private _watcherCount As Integer
     ''' <summary>
     ''' The port and the schedule values are held as text. An empty or non-numeric entry fails when
     ''' it is parsed as a number.
@@ -63,23 +63,23 @@ Partial Public Class Form1
     ''' </summary>
     Private _monitorThread As System.Threading.Thread
     Private _configDirectory As String
-    Private _cpuUsageText As String
-    Private _memoryThread As System.Threading.Thread
-    Private _iisStatusText As String
-    Private LastStatusText As String
-    Private _cpuPercent As Integer
+    Private _openedLogPath As String
+    Private _logLoadThread As System.Threading.Thread
+    Private _acceptedQqText As String
+    Private TrayRestoreMarker As String
+    Private _reportedEventCount As Integer
     ''' <summary>
     ''' A PerformanceCounter returns 0 from its first NextValue call, so a usage percentage is
     ''' meaningful only from the second sample on.
     ''' </summary>
     Private _cpuCounters As System.Diagnostics.PerformanceCounter()
-    Private _lastLogRecord As Object
+    Private _wmi As Object
     Private _cpuSampleIndex As Integer
     Private _memoryInfo As MEMORY_INFO
     Private _cpuThread As System.Threading.Thread
     Private _shutdownHour As Integer
     Private _scanDirectoryThread As System.Threading.Thread
-    Private _iisRestartMinute As Integer
+    Private _trojansFound As Integer
     Private _fileScanThread As System.Threading.Thread
     Private _filesScanned As Integer
     ''' <summary>
@@ -113,8 +113,8 @@ Partial Public Class Form1
     ''' These list views are not declared WithEvents, so Handles clauses cannot bind to them. Their
     ''' events have to be attached with AddHandler after they are created.
     ''' </summary>
-    Friend QuarantineListView As DoubleBufferListView
-    Friend TrustedListView As DoubleBufferListView
+    Friend LogListView As DoubleBufferListView
+    Friend EventListView As DoubleBufferListView
 
     ''' <summary>
     ''' With Declare Ansi, a ByVal String is copied into an ANSI buffer and copied back after the

@@ -54,7 +54,7 @@ Module SystemHelpers
             ' Errors are swallowed below.
             Dim 数据表 As DataTable = accessdb.读取数据库(MemoryHelper.DecodeString(38900) + 所有进程SQL)
 
-            Form1.QuarantineListView.Items.Clear()
+            Form1.LogListView.Items.Clear()
 
             If 数据表.Rows.Count > 0 Then
 
@@ -91,7 +91,7 @@ Module SystemHelpers
                         lvi2.BackColor = Color.Red
                     End If
 
-                    Form1.QuarantineListView.Items.Add(lvi2)
+                    Form1.LogListView.Items.Add(lvi2)
 
                 Next
 
