@@ -12,44 +12,44 @@ Partial Public Class Form1
     ''' anywhere, such as opening the key without write access, skips the INI write and is shown.
     ''' </summary>
     Private Sub ApplySynFloodSetting(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox防止SYN洪水攻击.Click
-        Dim AA01 As String
+        Dim iniPath As String
         Try
-            AA01 = Application.StartupPath & "\data\config\SynResist.ini"
+            iniPath = Application.StartupPath & "\data\config\SynResist.ini"
             If CheckBox防止SYN洪水攻击.Checked = True Then
                 Dim localmachine1 As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine
-                Dim AA02 = localmachine1.OpenSubKey("SYSTEM\CurrentControlSet\Services\Tcpip\Parameters", True)
+                Dim tcpipKey = localmachine1.OpenSubKey("SYSTEM\CurrentControlSet\Services\Tcpip\Parameters", True)
                 ' An existing SynAttackProtect is left as it is, whatever its number; only a
                 ' missing value is created.
-                Dim temp = AA02.GetValue("SynAttackProtect") '查看SynAttackProtect值是否存在，如果存在则不修改
+                Dim temp = tcpipKey.GetValue("SynAttackProtect") '查看SynAttackProtect值是否存在，如果存在则不修改
                 If temp <> Nothing Then
                     EncodingDetection.SystemHelpers.RunCommand("【成功】重新注册表使""防止SYN洪水攻击""功能起作用！" & Application.StartupPath & "\lsass.exe") '记录运行情况到历史记录
                 Else
                     '创建SynAttackProtect值
-                    AA02.SetValue("SynAttackProtect", "1", RegistryValueKind.DWord)
+                    tcpipKey.SetValue("SynAttackProtect", "1", RegistryValueKind.DWord)
                     EncodingDetection.SystemHelpers.RunCommand("【成功】重新注册表使""防止SYN洪水攻击""功能起作用！" & Application.StartupPath & "\lsass.exe") '记录运行情况到历史记录
                 End If
-                AA02.Close()
+                tcpipKey.Close()
 
                 ' The INI write comes after the registry change, so a failed registry step leaves
                 ' the saved state unchanged.
-                WriteINI("Data", "enable", CStr(CheckBox防止SYN洪水攻击.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enable", CStr(CheckBox防止SYN洪水攻击.Checked), iniPath)  '写入配置文件
                 MsgBox("注册表防止SYN洪水攻击已经被拨正！")
             Else
                 ' Unchecking never touches the registry; it only records the state and tells the
                 ' user how to remove the value by hand.
-                Dim AA03 As Boolean
-                AA03 = My.Computer.FileSystem.FileExists(Application.StartupPath & "\lsass.exe")
-                If AA03 = True Then
+                Dim lsassExists As Boolean
+                lsassExists = My.Computer.FileSystem.FileExists(Application.StartupPath & "\lsass.exe")
+                If lsassExists = True Then
                     EncodingDetection.SystemHelpers.RunCommand("【成功】""关闭防止SYN洪水攻击""功能！" & Application.StartupPath & "\lsass.exe") '记录运行情况到历史记录
                 End If
-                WriteINI("Data", "enable", CStr(CheckBox防止SYN洪水攻击.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enable", CStr(CheckBox防止SYN洪水攻击.Checked), iniPath)  '写入配置文件
 
                 EncodingDetection.SystemHelpers.RunCommand("【成功】已经关闭""防止SYN洪水攻击""功能！但系统重启后还是生效！")
 
                 MsgBox("关闭 SYN 洪水攻击时，可删除注册表路径下""SYSTEM\CurrentControlSet\Services\Tcpip\Parameters""下名为""SynAttackProtect""的值" & vbCrLf & "执行删除操作完毕," & vbCrLf & "重启系统。" & vbCrLf & "重新该选项会自动还原，不要手动修改注册表以免有风险。")
             End If
-        Catch AA04 As Exception
-            MsgBox("设置失败：" & AA04.Message)
+        Catch ex As Exception
+            MsgBox("设置失败：" & ex.Message)
         End Try
     End Sub
 #End Region
@@ -67,7 +67,7 @@ Partial Public Class Form1
                 Case Else '录入非法字符
                     e.Handled = True '处理为不接受
             End Select
-        Catch AA06 As Exception
+        Catch ex As Exception
         End Try
     End Sub
 
@@ -100,7 +100,7 @@ Partial Public Class Form1
 
             MsgBox("修改3389端口后重启电脑使的修改生效！", MsgBoxStyle.OkOnly)
 
-        Catch AA01 As Exception
+        Catch ex As Exception
         End Try
     End Sub
 #End Region
@@ -114,11 +114,11 @@ Partial Public Class Form1
 
         Try
 
-            Dim AA06 As String = Application.StartupPath & "\data\config\iisautorestart.ini"
+            Dim iniPath As String = Application.StartupPath & "\data\config\iisautorestart.ini"
 
-            WriteINI("Data", "enable", CStr(CheckBox_其它安全工具_定时重启iis.Checked), AA06)  '写入配置文件
-            WriteINI("Data", "hour", CStr(ComboBox_其它安全工具_定时重启iis时.Text), AA06)  '写入配置文件
-            WriteINI("Data", "minute", CStr(ComboBox_其它安全工具_定时重启iis分.Text), AA06)  '写入配置文件
+            WriteINI("Data", "enable", CStr(CheckBox_其它安全工具_定时重启iis.Checked), iniPath)  '写入配置文件
+            WriteINI("Data", "hour", CStr(ComboBox_其它安全工具_定时重启iis时.Text), iniPath)  '写入配置文件
+            WriteINI("Data", "minute", CStr(ComboBox_其它安全工具_定时重启iis分.Text), iniPath)  '写入配置文件
 
             IisRestartEnabled = CheckBox_其它安全工具_定时重启iis.Checked
             IisRestartHour = ComboBox_其它安全工具_定时重启iis时.Text
@@ -137,12 +137,12 @@ Partial Public Class Form1
     Private Sub SaveServerRestartSettings(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox其它安全工具_定时重启系统.Click
 
         Try
-            Dim AA06 As String = Application.StartupPath & "\data\config\TimingRestart.ini"
+            Dim iniPath As String = Application.StartupPath & "\data\config\TimingRestart.ini"
 
 
-            WriteINI("Data", "enable", CStr(CheckBox其它安全工具_定时重启系统.Checked), AA06)  '写入配置文件
-            WriteINI("Data", "hour", CStr(ComboBox其它安全工具_定时重启服务器时.Text), AA06)  '写入配置文件
-            WriteINI("Data", "minute", CStr(ComboBox其它安全工具_定时重启服务器分.Text), AA06)  '写入配置文件
+            WriteINI("Data", "enable", CStr(CheckBox其它安全工具_定时重启系统.Checked), iniPath)  '写入配置文件
+            WriteINI("Data", "hour", CStr(ComboBox其它安全工具_定时重启服务器时.Text), iniPath)  '写入配置文件
+            WriteINI("Data", "minute", CStr(ComboBox其它安全工具_定时重启服务器分.Text), iniPath)  '写入配置文件
 
             ServerRestartEnabled = CheckBox其它安全工具_定时重启系统.Checked
             ServerRestartHour = ComboBox其它安全工具_定时重启服务器时.Text
@@ -157,18 +157,18 @@ Partial Public Class Form1
 #Region "关闭提示方法"
     Private Sub ApplyWscriptShellSetting(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox_关闭WscriptShell.Click
         Try
-            Dim AA01 As String = Application.StartupPath & "\data\config\WscriptShell.ini"
+            Dim iniPath As String = Application.StartupPath & "\data\config\WscriptShell.ini"
             ' Checked means the WscriptShell launch prompt is turned off; the flag is stored under
             ' the key enable.
             If CheckBox_关闭WscriptShell.Checked = True Then
 
                 EncodingDetection.SystemHelpers.RunCommand("【注意】你关闭了剑儿 使用系统 WscriptShell.dll 组件启动程序 的提示信息！这有助于进行误报/漏报大流行时，经常会快速定位攻击者的手法！")
-                WriteINI("Data", "enable", CStr(CheckBox_关闭WscriptShell.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enable", CStr(CheckBox_关闭WscriptShell.Checked), iniPath)  '写入配置文件
                 MsgBox("已经关闭 使用系统 WscriptShell.dll 组件启动程序 的提示信息！")
             Else
 
                 EncodingDetection.SystemHelpers.RunCommand("【注意】你打开了剑儿 使用系统 WscriptShell.dll 组件启动程序 的提示信息！请注意最近运行的可疑日志！")
-                WriteINI("Data", "enable", CStr(CheckBox_关闭WscriptShell.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enable", CStr(CheckBox_关闭WscriptShell.Checked), iniPath)  '写入配置文件
                 MsgBox("已经打开 使用系统 WscriptShell.dll 组件启动程序 的提示信息！", MsgBoxStyle.OkOnly)
             End If
         Catch ex As Exception
@@ -178,17 +178,17 @@ Partial Public Class Form1
     Private Sub ApplyShellApplicationSetting(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox_关闭shellapplication.Click
         Try
 
-            Dim AA01 As String = Application.StartupPath & "\data\config\WscriptShell.ini"
+            Dim iniPath As String = Application.StartupPath & "\data\config\WscriptShell.ini"
 
             If CheckBox_关闭shellapplication.Checked = True Then
 
                 EncodingDetection.SystemHelpers.RunCommand("【注意】你打开了剑儿 使用系统 Shell.Application.ShellExecute 组件启动程序 的提示信息！请注意木马扩散过程！")
-                WriteINI("Data", "enableShellApplication", CStr(CheckBox_关闭shellapplication.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enableShellApplication", CStr(CheckBox_关闭shellapplication.Checked), iniPath)  '写入配置文件
                 MsgBox("已经打开 使用系统 Shell.Application.ShellExecute 组件启动程序 的提示信息！", MsgBoxStyle.OkOnly)
             Else
 
                 EncodingDetection.SystemHelpers.RunCommand("【注意】你关闭了剑儿 使用系统 Shell.Application.ShellExecute 组件启动程序 的提示信息！这有助于进行误报/漏报大流行时，经常会快速定位攻击者的手法！")
-                WriteINI("Data", "enableShellApplication", CStr(CheckBox_关闭shellapplication.Checked), AA01)  '写入配置文件
+                WriteINI("Data", "enableShellApplication", CStr(CheckBox_关闭shellapplication.Checked), iniPath)  '写入配置文件
                 MsgBox("已经关闭 使用系统 Shell.Application.ShellExecute 组件启动程序 的提示信息！")
             End If
         Catch ex As Exception
@@ -201,45 +201,45 @@ Partial Public Class Form1
 #Region "信任文件"
     Private Sub TrustFileFromList(ByVal sender As Object, ByVal e As EventArgs) Handles 添加信任ToolStripMenuItem.Click
         Try
-            Dim AA01, AA09, AA02 As String
-            Dim AA03() As String
-            Dim AA04() As String
-            Dim AA05 As DataTable
+            Dim fileName, originalPath, itemPath As String
+            Dim parts() As String
+            Dim nameParts() As String
+            Dim trusted As DataTable
             ' With no selected row, SelectedItems(0) throws and the catch ends the handler
             ' silently.
-            AA02 = EventListView.SelectedItems(0).SubItems(1).Text
+            itemPath = EventListView.SelectedItems(0).SubItems(1).Text
 
             ' A "→" at position 0 is ignored. Otherwise the text after the first arrow is used,
             ' e.g. "a.asp→D:\web\a.asp" gives "D:\web\a.asp".
-            If AA02.LastIndexOf("→") > 0 = True Then
-                AA03 = AA02.Split("→")
-                AA02 = AA03(1)
+            If itemPath.LastIndexOf("→") > 0 = True Then
+                parts = itemPath.Split("→")
+                itemPath = parts(1)
             End If
 
             ' Every "D:" is removed, not only a leading one, so "D:\web\a.asp" becomes
             ' "\web\a.asp".
-            AA01 = AA02.Replace("D:", "").Trim
-            AA09 = AA01.Trim
-            Dim AA05x = ""
+            fileName = itemPath.Replace("D:", "").Trim
+            originalPath = fileName.Trim
+            Dim protectedMark = ""
             ' Only the text before the first "保" is kept as the file name, e.g. "\web\a.asp保"
             ' gives "\web\a.asp".
-            If AA01.Contains("保") = True Then
-                AA04 = AA01.Split("保")
-                AA01 = AA04(0)
-                AA05x = "（保）"
+            If fileName.Contains("保") = True Then
+                nameParts = fileName.Split("保")
+                fileName = nameParts(0)
+                protectedMark = "（保）"
             End If
 
             ' Single quotes are doubled to keep the name inside the SQL literal. This lookup keeps
             ' the table free of duplicate names.
-            AA05 = accessdb.读取数据库("select *from 信任文件 where 文件名 ='" & AA01.Trim.Replace("'", "''") & "'")
-            If AA05.Rows.Count > 0 Then
+            trusted = accessdb.读取数据库("select *from 信任文件 where 文件名 ='" & fileName.Trim.Replace("'", "''") & "'")
+            If trusted.Rows.Count > 0 Then
                 MsgBox("已在信任列表里！")
                 Exit Sub
             End If
             ' The stored name is the same trimmed text used in the lookup, so a later lookup for
             ' it will match.
-            accessdb.执行数据库("insert into 信任文件 (文件名,类别,时间)values('" & AA01.Trim.Replace("'", "''") & "','信任文件','" & Now() & "')")
-            ListBox_信任文件.Items.Add(AA01.Trim)
+            accessdb.执行数据库("insert into 信任文件 (文件名,类别,时间)values('" & fileName.Trim.Replace("'", "''") & "','信任文件','" & Now() & "')")
+            ListBox_信任文件.Items.Add(fileName.Trim)
             MsgBox("添加信任成功！")
         Catch ex As Exception
 
@@ -251,46 +251,46 @@ Partial Public Class Form1
     ''' and the removal from the list still happen.
     ''' </summary>
     Private Sub TrustFileFromLogList(ByVal sender As Object, ByVal e As EventArgs) Handles 添加信任ToolStripMenuItem1.Click
-        Dim AA01, AA08, AA02, AA07 As String
-        Dim AA03() As String
-        Dim AA04() As String
-        Dim AA05 As DataTable
+        Dim fileName, protectedMark, itemPath, originalPath As String
+        Dim parts() As String
+        Dim nameParts() As String
+        Dim trusted As DataTable
         Dim item As ListViewItem
         Try
 
             ' The path comes from column 2 here, not column 1 as in the event list.
-            AA02 = LogListView.SelectedItems(0).SubItems(2).Text.Trim
+            itemPath = LogListView.SelectedItems(0).SubItems(2).Text.Trim
 
-            If AA02.LastIndexOf("→") > 0 = True Then
-                AA03 = AA02.Split("→")
-                AA02 = AA03(1)
+            If itemPath.LastIndexOf("→") > 0 = True Then
+                parts = itemPath.Split("→")
+                itemPath = parts(1)
             End If
 
-            AA01 = AA02.Replace("D:", "").Trim
-            AA07 = AA01.Trim
-            AA08 = ""
-            If AA01.Contains("保") = True Then
-                AA04 = AA01.Split("保")
-                AA01 = AA04(0)
-                AA08 = "（保）"
+            fileName = itemPath.Replace("D:", "").Trim
+            originalPath = fileName.Trim
+            protectedMark = ""
+            If fileName.Contains("保") = True Then
+                nameParts = fileName.Split("保")
+                fileName = nameParts(0)
+                protectedMark = "（保）"
             End If
 
 
-            AA05 = accessdb.读取数据库("select *from 信任文件 where 文件名 ='" & AA01.Trim.Replace("'", "''") & "'")
-            If AA05.Rows.Count > 0 Then
+            trusted = accessdb.读取数据库("select *from 信任文件 where 文件名 ='" & fileName.Trim.Replace("'", "''") & "'")
+            If trusted.Rows.Count > 0 Then
                 MsgBox("已在信任列表里！")
             Else
 
 
-                accessdb.执行数据库("insert into 信任文件 (文件名,类别,时间)values('" & AA01.Trim.Replace("'", "''") & "','信任文件','" & Now() & "')")
-                ListBox_信任文件.Items.Add(AA01.Trim)
+                accessdb.执行数据库("insert into 信任文件 (文件名,类别,时间)values('" & fileName.Trim.Replace("'", "''") & "','信任文件','" & Now() & "')")
+                ListBox_信任文件.Items.Add(fileName.Trim)
                 MsgBox("添加信任成功！")
             End If
 
-            If AA08 <> "" Then
+            If protectedMark <> "" Then
                 ' RenameFile takes only the new name, so the file stays in its folder. For
                 ' example, "\web\a.asp保" is renamed to "a.asp".
-                My.Computer.FileSystem.RenameFile(AA07, System.IO.Path.GetFileName(AA01.Trim)) ' 将文件改名 
+                My.Computer.FileSystem.RenameFile(originalPath, System.IO.Path.GetFileName(fileName.Trim)) ' 将文件改名 
             End If
 
 
@@ -305,8 +305,8 @@ Partial Public Class Form1
     Private Sub OpenTrustedFilesDialog(ByVal sender As Object, ByVal e As EventArgs) Handles Button_信任文件.Click
 
         Try
-            Dim AA01 As New 信任文件
-            AA01.ShowDialog()
+            Dim dialog As New 信任文件
+            dialog.ShowDialog()
         Catch ex As Exception
 
         End Try
@@ -323,34 +323,34 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub QueryLogs(ByVal sender As Object, ByVal e As EventArgs) Handles Button_日志查看_确定.Click
 
-        Dim AA01, AA02, AA08, AA03 As String
+        Dim eventKind, pathText, suspicious, dateText As String
         Try
-            AA03 = ""
+            dateText = ""
             If DateTimePicker_日志查看日期.Checked = True Then '是否选择了日期
 
                 ' Uses the picker's display text, so the date format follows the picker's Format
                 ' setting.
-                AA03 = DateTimePicker_日志查看日期.Text
+                dateText = DateTimePicker_日志查看日期.Text
             End If
 
-            AA01 = ""
-            AA02 = ""
-            AA08 = ""
+            eventKind = ""
+            pathText = ""
+            suspicious = ""
 
             If ComboBox_日志查看_事件.Text <> "ALL" Then '事件下拉列表 全部分类的选择
-                AA01 = ComboBox_日志查看_事件.Text '选择不是全部的分类 加上条件
+                eventKind = ComboBox_日志查看_事件.Text '选择不是全部的分类 加上条件
             End If
             If CheckBox_日志查看_可疑.Checked = True Then '是否启动可疑筛选
-                AA08 = "可疑文件"
+                suspicious = "可疑文件"
             End If
 
             If TextBox_日志查看_路径.Text.Trim <> "" Then '用户是否输入了路径
                 ' Only the emptiness check uses the trimmed text; the untrimmed text is what gets
                 ' passed on.
-                AA02 = TextBox_日志查看_路径.Text '输入了路径 加上条件
+                pathText = TextBox_日志查看_路径.Text '输入了路径 加上条件
             End If
 
-            EncodingDetection.SystemHelpers.PopulateListView(AA03, AA01, AA08, AA02)  '促使数据库读取
+            EncodingDetection.SystemHelpers.PopulateListView(dateText, eventKind, suspicious, pathText)  '促使数据库读取
         Catch ex As Exception
 
         End Try
@@ -359,10 +359,10 @@ Partial Public Class Form1
     Private Sub OpenCustomVirusLibrary(ByVal sender As Object, ByVal e As EventArgs) Handles Button_自定义病毒库.Click
 
         Try
-            Dim AA01 As New 自定义病毒库
-            AA01.网卡号22 = NetworkCardNumber
-            AA01.httpurl22 = HttpUrl
-            AA01.ShowDialog()
+            Dim library As New 自定义病毒库
+            library.网卡号 = NetworkCardNumber
+            library.httpurl = HttpUrl
+            library.ShowDialog()
         Catch ex As Exception
 
         End Try
@@ -391,10 +391,10 @@ Partial Public Class Form1
     Private Sub OpenDeleteLogDialog(ByVal sender As Object, ByVal e As EventArgs) Handles 日志_Button删除日志.Click
 
         Try
-            Dim AA01 As New 删除日志
+            Dim dialog As New 删除日志
             ' The modal dialog returns before the log tab is refreshed, so the refresh sees the
             ' deletions.
-            AA01.ShowDialog()
+            dialog.ShowDialog()
             日志选项卡()
         Catch ex As Exception
 

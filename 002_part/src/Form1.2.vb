@@ -133,7 +133,7 @@ Partial Public Class Form1
     End Function
 
     '添加
-    Public Sub 添加(ByVal a1 As String, ByVal a2 As String, ByVal 木马特征 As String)
+    Public Sub 添加(ByVal action As String, ByVal eventPath As String, ByVal 木马特征 As String)
         Try
             Dim typeFlag As String
             Dim newItem As New ListViewItem
@@ -142,7 +142,7 @@ Partial Public Class Form1
             Dim eventTime As String
             ' Action codes stored in the database: Created 1, Deleted 2, Changed 3, and Renamed or
             ' anything else 4.
-            Select Case a1
+            Select Case action
                 Case "Created"
                     actionCode = 1
                 Case "Deleted"
@@ -156,20 +156,20 @@ Partial Public Class Form1
             End Select
 
             With newItem
-                .Text = a1
+                .Text = action
 
                 ' A non-empty signature marks the row with a prefix and typeFlag 1; the open and
                 ' view handlers strip this prefix again.
                 If 木马特征.ToString <> "" Then
-                    .SubItems.Add("【木马特征】" & a2)
+                    .SubItems.Add("【木马特征】" & eventPath)
                     typeFlag = 1
                 Else
-                    .SubItems.Add(a2)
+                    .SubItems.Add(eventPath)
                     typeFlag = 0
                 End If
 
                 ' Quotes are doubled because the path is concatenated into a quoted SQL literal.
-                filePath = Replace(a2, "'", "''")
+                filePath = Replace(eventPath, "'", "''")
                 eventTime = Now
                 .SubItems.Add(Environment.UserName)
                 .SubItems.Add(Now)
@@ -186,7 +186,7 @@ Partial Public Class Form1
                 End If
 
             ElseIf 木马特征.ToString = "" Then
-                If a1 = "Created" And 日志添加 = True Then
+                If action = "Created" And 日志添加 = True Then
                     If filePath <> "" Then
                         accessdb.执行数据库("insert into [ASC] (Action,Type,Path,time,time2)  select '" & actionCode & "','" & typeFlag & "','" & filePath & "','" & eventTime & MemoryHelper.DecodeString(3340))
 
@@ -194,7 +194,7 @@ Partial Public Class Form1
                     End If
                 End If
 
-                If a1 = "Deleted" And 日志删除 = True Then
+                If action = "Deleted" And 日志删除 = True Then
                     If filePath <> "" Then
                         accessdb.执行数据库("insert into [ASC] (Action,Type,Path,time,time2)  select '" & actionCode & "','" & typeFlag & "','" & filePath & "','" & eventTime & MemoryHelper.DecodeString(3454))
 
@@ -203,7 +203,7 @@ Partial Public Class Form1
                 End If
 
 
-                If a1 = "Changed" And 日志改变 = True Then
+                If action = "Changed" And 日志改变 = True Then
                     If filePath <> "" Then
                         accessdb.执行数据库("insert into [ASC] (Action,Type,Path,time,time2)  select '" & actionCode & "','" & typeFlag & "','" & filePath & "','" & eventTime & MemoryHelper.DecodeString(3568))
 
@@ -211,7 +211,7 @@ Partial Public Class Form1
                     End If
                 End If
 
-                If a1 = "Renamed" And 日志更名 = True Then
+                If action = "Renamed" And 日志更名 = True Then
                     If filePath <> "" Then
                         accessdb.执行数据库("insert into [ASC] (Action,Type,Path,time,time2)  select '" & actionCode & "','" & typeFlag & "','" & filePath & "','" & eventTime & MemoryHelper.DecodeString(3682))
 
@@ -230,12 +230,12 @@ Partial Public Class Form1
 
 
 
-            _currentPath = a2
+            _currentPath = eventPath
 
             ' Tray balloons are shown only while the window is hidden.
             If IsHidden = True Then
                 NotifyIcon1.BalloonTipTitle = "发现事件"
-                NotifyIcon1.BalloonTipText = "事件：" & a1 & "" & vbNewLine & "路径：" & a2
+                NotifyIcon1.BalloonTipText = "事件：" & action & "" & vbNewLine & "路径：" & eventPath
                 NotifyIcon1.ShowBalloonTip(1000)
             End If
 

@@ -209,34 +209,34 @@ Partial Public Class Form1
     ''' is excluded.
     ''' </summary>
     Public Sub 更名文件(ByVal source As Object, ByVal e As System.IO.RenamedEventArgs)
-        Dim pp As Integer = 0
+        Dim excluded As Integer = 0
         Dim path As String = e.FullPath.ToString
-        Dim jkj As String = ""
+        Dim hitMark As String = ""
         Try
             ' Trusted files skip the signature scan but still reach the rename logging below.
             If Not ListBox_信任文件.Items.Contains(path) Then
                 Try
-                    Dim oaa As String = ""
-                    Dim aaa2 As String = ""
-                    oaa = IO.Path.GetExtension(path)
+                    Dim ext As String = ""
+                    Dim content As String = ""
+                    ext = IO.Path.GetExtension(path)
                     Dim Extension As String = ""
                     Dim suffixes As String() = 木马监控后缀.Split("|")
                     For i As Integer = 0 To suffixes.Length - 1
                         ' Suffixes match case-insensitively as substrings of the extension; empty
                         ' entries are skipped because they would match any extension.
-                        If oaa.ToLower.Contains(suffixes(i).ToString.ToLower) And Not suffixes(i).ToString = "" And Not String.Join("|", ListBox过虑后缀.Items.Cast(Of Object)).ToLower.Contains(oaa.ToLower) Then
+                        If ext.ToLower.Contains(suffixes(i).ToString.ToLower) And Not suffixes(i).ToString = "" And Not String.Join("|", ListBox过虑后缀.Items.Cast(Of Object)).ToLower.Contains(ext.ToLower) Then
                             Extension = DecodeString(10240)
                             Exit For
                         End If
                     Next
                     If Extension = DecodeString(10246) Then
-                        Dim gddg = 0
+                        Dim waits = 0
                         ' Waits up to about two minutes (2 s × 61 tries) for the file to be
                         ' released, then reads it anyway.
                         While SystemHelpers.FileAccess_f(path)
                             Thread.Sleep(2000)
-                            gddg = gddg + 1
-                            If gddg > 60 Then
+                            waits = waits + 1
+                            If waits > 60 Then
                                 Exit While
                             End If
                         End While
@@ -245,14 +245,14 @@ Partial Public Class Form1
                         If encod Is Nothing Then
                             encod = System.Text.Encoding.Default
                         End If
-                        aaa2 = My.Computer.FileSystem.ReadAllText(path, encod)
-                        If Not SystemHelpers.FindFirstMatchingKeyword(aaa2, 特征码).ToString = "" Then
+                        content = My.Computer.FileSystem.ReadAllText(path, encod)
+                        If Not SystemHelpers.FindFirstMatchingKeyword(content, 特征码).ToString = "" Then
                             NotifyIcon1.BalloonTipIcon = ToolTipIcon.Error
                             NotifyIcon1.BalloonTipTitle = DecodeString(10252)
                             NotifyIcon1.BalloonTipText = DecodeString(10276) & path
                             NotifyIcon1.ShowBalloonTip(2000)
-                            jkj = DecodeString(10308)
-                            添加(DecodeString(10316), path, jkj)
+                            hitMark = DecodeString(10308)
+                            添加(DecodeString(10316), path, hitMark)
                             ' Timer1 clears _recentEvent and disables itself on its next tick.
                             Timer1.Enabled = True
                             _recentEvent = 1
@@ -275,27 +275,27 @@ Partial Public Class Form1
                 Catch ex As Exception
                 End Try
             End If
-            Dim dfj As Object() = 过虑列表.Split("|")
-            Dim gffd As Object() = 过虑列表no.Split("|")
+            Dim includes As Object() = 过虑列表.Split("|")
+            Dim excludes As Object() = 过虑列表no.Split("|")
             ' A path containing any exclusion entry is ignored.
             If Not 过虑列表no.ToString = "" Then
-                For ih As Integer = 0 To gffd.Length - 1
-                    If e.FullPath.ToLower.Contains(gffd(ih).ToString.ToLower) Then
-                        pp = 1
+                For ih As Integer = 0 To excludes.Length - 1
+                    If e.FullPath.ToLower.Contains(excludes(ih).ToString.ToLower) Then
+                        excluded = 1
                         Exit Sub
                     End If
                 Next
             End If
-            If pp = 1 Then
+            If excluded = 1 Then
                 Exit Sub
             End If
             ' With an include list, only paths containing an entry are logged; with an empty list,
             ' every rename is logged.
-            If Not 过虑列表.ToString = "" And pp = 0 Then
-                For aa As Integer = 0 To dfj.Length - 1
-                    If Not dfj(aa).ToString = "" Then
-                        If e.FullPath.ToLower.Contains(dfj(aa).ToString.ToLower) Then
-                            添加(DecodeString(10372), e.OldFullPath & DecodeString(10380) & e.FullPath.ToString, jkj)
+            If Not 过虑列表.ToString = "" And excluded = 0 Then
+                For aa As Integer = 0 To includes.Length - 1
+                    If Not includes(aa).ToString = "" Then
+                        If e.FullPath.ToLower.Contains(includes(aa).ToString.ToLower) Then
+                            添加(DecodeString(10372), e.OldFullPath & DecodeString(10380) & e.FullPath.ToString, hitMark)
                             Timer1.Enabled = True
                             _recentEvent = 1
                             Return
@@ -303,7 +303,7 @@ Partial Public Class Form1
                     End If
                 Next
             Else
-                添加(DecodeString(10390), e.OldFullPath & DecodeString(10398) & e.FullPath.ToString, jkj)
+                添加(DecodeString(10390), e.OldFullPath & DecodeString(10398) & e.FullPath.ToString, hitMark)
                 Timer1.Enabled = True
                 _recentEvent = 1
                 Return

@@ -2,8 +2,8 @@ Option Strict Off
 
 Public Class 自定义病毒库
 
-    Public httpurl22
-    Public 网卡号22
+    Public httpurl
+    Public 网卡号
     Private Sub 自定义病毒库_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             If IO.File.Exists(Application.StartupPath & "\病毒库\自定义病毒库.txt") Then
@@ -57,7 +57,7 @@ Public Class 自定义病毒库
 
                 ' Line breaks are removed and the rest escaped, so the whole list travels in one
                 ' query value.
-                Dim mn As String = "http://" & httpurl22 & "/upload.asp?f=" & Uri.EscapeDataString(TextBox病毒库.Text.Trim().Replace(Chr(13), "").Replace(Chr(10), "")) & "&id=" & 网卡号22
+                Dim mn As String = "http://" & httpurl & "/upload.asp?f=" & Uri.EscapeDataString(TextBox病毒库.Text.Trim().Replace(Chr(13), "").Replace(Chr(10), "")) & "&id=" & 网卡号
                 WebBrowser1.Navigate(mn)
                 MsgBox("你的自定义病毒库已经更新!")
 
