@@ -147,7 +147,7 @@ Public NotInheritable Class App
 
     ''' <summary>Puts back a data file as the monitor ships it.</summary>
     Public Shared Sub RestoreShipped(ByVal name As String)
-        IO.File.Copy(IO.Path.Combine(Folder, "../../../../002_part/src", name), IO.Path.Combine(Folder, name), True)
+        IO.File.Copy(IO.Path.Combine(Folder, "../../../../剑儿服务器木马监控器", name), IO.Path.Combine(Folder, name), True)
     End Sub
 
     Public Shared Function NewFolder() As String
