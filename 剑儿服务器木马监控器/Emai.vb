@@ -1,5 +1,4 @@
 Imports System.Runtime.InteropServices
-Imports AppModel.Core
 Public Class Emai
 
     ' 调用ini函数

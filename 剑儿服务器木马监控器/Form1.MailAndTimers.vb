@@ -163,7 +163,7 @@ Partial Public Class Form1
                 End If
                 Dim filePath As String = _currentPath
                 Dim i As Integer = InStrRev(_currentPath, "\")
-                System.Diagnostics.Process.Start(Mid(filePath, 1, CInt(i.ToString.Replace(".", ""))))
+                System.Diagnostics.Process.Start(Mid(filePath, 1, i))
                 _currentPath = ""
             End If
         Catch ex As Exception
@@ -194,7 +194,6 @@ Partial Public Class Form1
     Private Sub OnResizeWindow(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
         Try
             If Me.WindowState = FormWindowState.Minimized Then
-                Me.ShowInTaskbar = False
                 Me.ShowInTaskbar = False
                 Me.Hide()
             Else

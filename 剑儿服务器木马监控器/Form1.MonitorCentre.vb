@@ -123,13 +123,11 @@ Partial Public Class Form1
         GetPrivateProfileStringA(Section, AppName, lpDefault, strTemp, Len(strTemp), FileName)
         ' Keep only the text before the first null the API wrote, e.g. "abc" + Chr(0) + padding
         ' gives InStr = 4, so 3 characters.
-        Dim str As String = Strings.Left(strTemp, InStr(strTemp, Chr(0)) - 1)
-        Return str
+        Return Strings.Left(strTemp, InStr(strTemp, Chr(0)) - 1)
     End Function
 
     Public Function WriteINI(ByVal Section As String, ByVal AppName As String, ByVal lpDefault As String, ByVal FileName As String) As Long
-        Dim a As Long = WritePrivateProfileStringA(Section, AppName, lpDefault, FileName)
-        Return a
+        Return WritePrivateProfileStringA(Section, AppName, lpDefault, FileName)
     End Function
 
     '添加

@@ -73,9 +73,9 @@ Partial Public Class Form1
     End Sub
 
     '查找所有文件
-    Sub ListFiles(ByVal Patha As String, ByVal abc As Boolean)
+    Sub ListFiles(ByVal folder As String, ByVal recursive As Boolean)
         Try
-            Dim di As DirectoryInfo = New DirectoryInfo(Patha)
+            Dim di As DirectoryInfo = New DirectoryInfo(folder)
             Dim fi As FileInfo
             Dim diA() As DirectoryInfo
             Dim fiA() As FileInfo
@@ -94,7 +94,7 @@ Partial Public Class Form1
                 Next
             Next
             ' Passing True walks every subfolder below the given one.
-            If abc = True Then
+            If recursive = True Then
                 diA = di.GetDirectories
                 For i As Integer = 0 To diA.Length - 1
                     Dim di2 As DirectoryInfo
@@ -173,8 +173,6 @@ Partial Public Class Form1
                         If 编码 Is Nothing Then 编码 = System.Text.Encoding.Default
                         Me.LB_查杀_状况.Text = "正在查杀的木马文件" + 路径目录
                         文件内容 = My.Computer.FileSystem.ReadAllText(路径目录, 编码)
-                        第一网址 = 第一网址
-                        第二网址 = 第二网址
                         木马文件 = 0
                         ' Text is replaced only when the search text is non-blank and replacing is
                         ' ticked.
@@ -317,9 +315,9 @@ Partial Public Class Form1
         Try
             ' The same string is saved to MySkin.ini and given to the skin engine, so the choice
             ' survives a restart.
-            Dim Fff As String = "SkinFile=" + ComboBox_软件皮肤.SelectedIndex.ToString + ";StripType=7"
-            My.Computer.FileSystem.WriteAllText(Application.StartupPath + "\MySkin.ini", Fff, False)
-            SkinEngine1.SkinFile = Fff
+            Dim skinSetting As String = "SkinFile=" + ComboBox_软件皮肤.SelectedIndex.ToString + ";StripType=7"
+            My.Computer.FileSystem.WriteAllText(Application.StartupPath + "\MySkin.ini", skinSetting, False)
+            SkinEngine1.SkinFile = skinSetting
         Catch ex As Exception
 
         End Try

@@ -2,9 +2,6 @@ Imports Microsoft.Win32
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "字段"
-#End Region
-
 #Region "其它安全工具"
 #Region "有关防止SYN洪水攻击选项"
     ''' <summary>

@@ -106,8 +106,7 @@ Partial Public Class Form1
         str = Regex.Replace(str, "http://[^\s]*", "")        '链接
         ' Trailing whitespace is trimmed last, after the other replacements.
         str = Regex.Replace(str, "\s+$", "")
-        Dim urls As String = str
-        Return urls
+        Return str
     End Function
 
     Public Sub 打开日志()
@@ -184,8 +183,8 @@ Partial Public Class Form1
     Private Sub ValidateQqKeyInput(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles QQ.KeyUp
         Try
             ' VB evaluates And before Or, so each range groups correctly. 48–57 are top-row
-            ' digits, 96–105 numpad digits, and 8, 45 and 46 are Backspace, Insert and Delete.
-            If e.KeyValue > 47 And e.KeyValue < 58 Or e.KeyValue > 95 And e.KeyValue < 106 Or e.KeyValue = 8 Or e.KeyValue = 45 Or e.KeyValue = 46 Then
+            ' digits and 96–105 numpad digits.
+            If e.KeyValue > 47 And e.KeyValue < 58 Or e.KeyValue > 95 And e.KeyValue < 106 Or e.KeyValue = Keys.Back Or e.KeyValue = Keys.Insert Or e.KeyValue = Keys.Delete Then
                 ' This keeps the last accepted value for the revert below.
                 _acceptedQqText = QQ.Text
             Else

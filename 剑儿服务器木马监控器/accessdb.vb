@@ -54,18 +54,14 @@ Public Class accessdb
     End Function
 
     Shared Function DB_CnStr() As String
-        Dim Str As String
-        Str = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + Application.StartupPath + "\config.mdb"
-        Return Str
+        Return "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + Application.StartupPath + "\config.mdb"
     End Function
     Public Shared Function 读取数据库(ByVal sqlstr As String) As DataTable
         Dim conn As New Data.OleDb.OleDbConnection
         Try
-            Dim strBuilder As New StringBuilder
             conn.ConnectionString = DB_CnStr()
             conn.Open()
-            strBuilder.Append(sqlstr)
-            Dim cmd As New Data.OleDb.OleDbCommand(strBuilder.ToString, conn)
+            Dim cmd As New Data.OleDb.OleDbCommand(sqlstr, conn)
             Dim dap As New Data.OleDb.OleDbDataAdapter(cmd)
             Dim dt = New DataTable
             dap.Fill(dt)
@@ -81,12 +77,9 @@ Public Class accessdb
     Public Shared Function 执行数据库(ByVal sqlstr As String) As Boolean
         Dim conn As New Data.OleDb.OleDbConnection
         Try
-            Dim strBuilder As New StringBuilder
             conn.ConnectionString = DB_CnStr()
             conn.Open()
-            Dim strSql As New StringBuilder
-            strSql.Append(sqlstr)
-            Dim cmd As New Data.OleDb.OleDbCommand(strSql.ToString, conn)
+            Dim cmd As New Data.OleDb.OleDbCommand(sqlstr, conn)
             cmd.ExecuteNonQuery()
             conn.Close()
             Return True

@@ -173,13 +173,13 @@ Module SystemHelpers
         Dim sc As New ServiceProcess.ServiceController
         sc.ServiceName = "w3svc"
 
-        Dim MS_express As Integer = 0
+        Dim status As Integer = 0
         ' ServiceControllerStatus values: 1 Stopped, 2 StartPending, 3 StopPending, 4 Running, 7
         ' Paused. 5 and 6 leave the label and buttons as they were. Reading Status throws if w3svc
         ' is not installed.
-        MS_express = sc.Status
+        status = sc.Status
 
-        Select Case MS_express
+        Select Case status
             Case 1
                 Form1.Label_其它安全工具_IIS状态.Text = "已被停止"
 
