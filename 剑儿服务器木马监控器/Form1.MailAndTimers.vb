@@ -111,7 +111,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Public Sub 内存管理a()
+    Public Sub 获取内存及CPU()
         Try
             Dim CPUCount As Integer = 0
             Dim CPUUsage As Integer = 0
@@ -147,7 +147,7 @@ Partial Public Class Form1
 
     Private Sub StartMemoryCpuThread(ByVal sender As Object, ByVal e As EventArgs) Handles Button_其它安全工具_获取内存及CPU.Click
         Try
-            _cpuThread = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf 内存管理a))
+            _cpuThread = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf 获取内存及CPU))
             _cpuThread.Start()
         Catch ex As Exception
             '异常处理

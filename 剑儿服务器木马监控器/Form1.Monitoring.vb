@@ -64,11 +64,11 @@ Partial Public Class Form1
     End Function
 
 
-    Private Sub OnFormClosing(ByVal m As Object, ByVal s As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             ' Only a user close asks first; other close reasons, such as Windows shutdown, close
             ' without a prompt.
-            If s.CloseReason = CloseReason.UserClosing Then
+            If e.CloseReason = CloseReason.UserClosing Then
                 Dim result = MsgBox(DecodeString(9952), MsgBoxStyle.YesNo, DecodeString(10034))
                 If result = MsgBoxResult.Yes Then
                     ' Kill ends the process at once, so the watchers stop with it.
@@ -77,7 +77,7 @@ Partial Public Class Form1
                 Else
                     ' Cancelling and hiding keeps the watchers running while the form is out of
                     ' sight.
-                    s.Cancel = True
+                    e.Cancel = True
                     Me.Hide()
                     IsHidden = True
                 End If
@@ -86,19 +86,19 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub OpenMonitorSettings(ByVal m As Object, ByVal e As System.EventArgs) Handles Button监控后缀.Click
+    Private Sub OpenMonitorSettings(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button监控后缀.Click
         Dim d As New Form2
         d.Show()
     End Sub
 
-    Private Sub ClearListItems(ByVal m As Object, ByVal s As System.EventArgs) Handles Button清空记录.Click
+    Private Sub ClearListItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button清空记录.Click
         Try
             EventListView.Items.Clear()
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub OnStopMonitorClick2(ByVal m As Object, ByVal s As System.EventArgs) Handles Button停止监控.Click
+    Private Sub OnStopMonitorClick2(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button停止监控.Click
         Try
             Button开始监控.Enabled = True
             开始监控ToolStripMenuItem.Enabled = True
@@ -111,7 +111,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ResetAlertTimer(ByVal m As Object, ByVal s As System.EventArgs) Handles Timer1.Tick
+    Private Sub ResetAlertTimer(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Try
             _recentEvent = 0
             Timer1.Enabled = False
@@ -119,7 +119,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub OnStartMonitorClick(ByVal m As Object, ByVal s As System.EventArgs) Handles Button开始监控.Click
+    Private Sub OnStartMonitorClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button开始监控.Click
         Try
             Dim j As Integer = 0
             ' Only non-empty folder entries count; with none, the user is asked to add one and

@@ -10,7 +10,7 @@ Partial Public Class Form1
     Dim 计划任务分钟 As String
     '设置时间
 
-    Private Sub OnStartButtonClick(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles BT_查杀_开始查杀.Click
+    Private Sub OnStartButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_查杀_开始查杀.Click
         Try
 
             If 注册 = "密钥碰撞失败" And 过期 = "过期" Then
@@ -233,7 +233,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub OnResultItemOpen(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles TSM_查杀_查看内容右键.Click
+    Private Sub OnResultItemOpen(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM_查杀_查看内容右键.Click
         Try
             Dim 路径地址 As String
             Dim 路径 As String = Me.LB_查杀_结果.SelectedItem.ToString()
@@ -250,7 +250,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub OnOpenContainingFolder(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles TSM_查杀_打开目录右键.Click
+    Private Sub OnOpenContainingFolder(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM_查杀_打开目录右键.Click
         Try
             Dim 路径地址 As String
             Dim 路径 As String = Me.LB_查杀_结果.SelectedItem.ToString()
@@ -270,7 +270,7 @@ Partial Public Class Form1
     ''' The scan thread starts once the queue has items. The timer then turns itself off so only one
     ''' scan thread starts per run.
     ''' </summary>
-    Private Sub OnScanTimerTick(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles Timer开始查杀木马.Tick
+    Private Sub OnScanTimerTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer开始查杀木马.Tick
         Try
             If Me.LB_查杀_代查杀文件.Items.Count > 0 Then
                 _fileScanThread = New Thread(AddressOf 开始查杀)
@@ -282,21 +282,21 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub OnFormLeave(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles Me.Leave
+    Private Sub OnFormLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Leave
         Try
         Catch ex As Exception
 
         End Try
     End Sub
 
-    Private Sub OnReservedEventTwo(ByVal m As System.Object, ByVal as1 As System.EventArgs)
+    Private Sub OnReservedEventTwo(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
         Catch ex As Exception
 
         End Try
     End Sub
 
-    Private Sub OnOpenLinkClick(ByVal m As System.Object, ByVal as1 As System.EventArgs)
+    Private Sub OnOpenLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             ' Nothing is opened while the text is empty.
             If _openedLogPath <> "" Then System.Diagnostics.Process.Start(_openedLogPath)
@@ -305,13 +305,13 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub OnCopyMenuClick(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles ToolStripMenuItem_复制.Click
+    Private Sub OnCopyMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_复制.Click
         Try
         Catch ex As Exception
 
         End Try
     End Sub
-    Private Sub OnSaveSkinSelection(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles ComboBox_软件皮肤.SelectedIndexChanged
+    Private Sub OnSaveSkinSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_软件皮肤.SelectedIndexChanged
         Try
             ' The same string is saved to MySkin.ini and given to the skin engine, so the choice
             ' survives a restart.
@@ -324,7 +324,7 @@ Partial Public Class Form1
     End Sub
 #Region "服务启动、停止"
     '启动IIS
-    Private Sub OnStartIisClick(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles Button启动IIS.Click
+    Private Sub OnStartIisClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button启动IIS.Click
         Try
             Dim myService As New ServiceProcess.ServiceController
             myService.ServiceName = "iisadmin"
@@ -341,7 +341,7 @@ Partial Public Class Form1
         End Try
     End Sub
     '停止IIS
-    Private Sub OnStopServiceClick(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles Button停止IIS.Click
+    Private Sub OnStopServiceClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button停止IIS.Click
         Try
             Dim myService As New ServiceProcess.ServiceController
             myService.ServiceName = "iisadmin"
@@ -354,7 +354,7 @@ Partial Public Class Form1
 
 #End Region
     ''计划任务
-    Private Sub OnScheduleTimerTick(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles Timer_每分.Tick
+    Private Sub OnScheduleTimerTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_每分.Tick
         Try
             ' The hour and minute settings are strings compared with the clock. The task runs on
             ' every tick that falls in the matching minute.
@@ -370,7 +370,7 @@ Partial Public Class Form1
     End Sub
 
     '防止ASP加密的木马运行 
-    Private Sub OnApplyAspProtection(ByVal m As System.Object, ByVal as1 As System.EventArgs) Handles CheckBox_防止ASP加密的木马运行.Click
+    Private Sub OnApplyAspProtection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_防止ASP加密的木马运行.Click
         Try
             Dim str防止ASP加密的木马运行INI路径 As String = Application.StartupPath + "\data\config\防木马.ini"
 
