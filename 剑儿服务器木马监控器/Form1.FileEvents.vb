@@ -11,71 +11,71 @@ Partial Public Class Form1
 
     Sub 新建文件(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
         Try
-            Dim plfc As Integer = 0
-            Dim tjdz As String = e.FullPath.ToString
-            Dim btfc, zj As String
-            btfc = ""
+            Dim excluded As Integer = 0
+            Dim path As String = e.FullPath
+            Dim hitMark, zj As String
+            hitMark = ""
             zj = ""
             For i As Integer = 0 To ListBox_信任文件.Items.Count - 1
                 zj = zj & (ListBox_信任文件.Items(i) & "|")
             Next
             Dim qq As Object = zj
             ' Trusted paths skip the signature scan but still go through the path filters.
-            If ListBox_信任文件.Items.Contains(tjdz) = False Then
+            If ListBox_信任文件.Items.Contains(path) = False Then
                 Try
-                    Dim kzm, wjnr As String
-                    kzm = ""
-                    wjnr = ""
-                    kzm = System.IO.Path.GetExtension(tjdz)
-                    Dim kk As String = ""
-                    Dim fck() As String
-                    fck = 木马监控后缀.Split("|")
-                    For itl As Integer = 0 To fck.Length - 1
+                    Dim ext, content As String
+                    ext = ""
+                    content = ""
+                    ext = System.IO.Path.GetExtension(path)
+                    Dim matched As String = ""
+                    Dim suffixes() As String
+                    suffixes = 木马监控后缀.Split("|")
+                    For itl As Integer = 0 To suffixes.Length - 1
                         ' A blank entry is skipped because Contains("") is always true. A trailing
                         ' "|" in 木马监控后缀 yields one. The extension is matched by substring, so an
                         ' entry of "asp" also matches ".aspx".
-                        Dim c = kzm.ToLower.Contains(fck(itl).ToLower.ToString) And fck(itl).ToString <> "" And String.Join("|", ListBox过虑后缀.Items.Cast(Of Object)).ToLower.Contains(kzm.ToLower) = False
+                        Dim c = ext.ToLower.Contains(suffixes(itl).ToLower) And suffixes(itl) <> "" And String.Join("|", ListBox过虑后缀.Items.Cast(Of Object)).ToLower.Contains(ext.ToLower) = False
                         If c Then
-                            kk = "ok"
+                            matched = "ok"
                             Exit For
                         End If
                     Next
-                    If kk = "ok" Then
-                        Dim cls1 As Integer = 0
+                    If matched = "ok" Then
+                        Dim waits As Integer = 0
                         ' Waits up to about 61 seconds (1 s sleeps) for the writer to release the
                         ' file. It then reads anyway, and a failed read falls into the Catch
                         ' below. This handler stays blocked while it waits.
-                        Do While EncodingDetection.SystemHelpers.FileAccess_f(tjdz)
+                        Do While EncodingDetection.SystemHelpers.FileAccess_f(path)
                             System.Threading.Thread.Sleep(1000)
-                            cls1 = cls1 + 1
-                            If cls1 > 60 Then
+                            waits = waits + 1
+                            If waits > 60 Then
                                 Exit Do
                             End If
                         Loop
-                        Dim zw As System.Text.Encoding
-                        zw = EncodingDetection.SystemHelpers.DetectFileEncoding(tjdz)
-                        If zw Is Nothing Then
+                        Dim encoding As System.Text.Encoding
+                        encoding = EncodingDetection.SystemHelpers.DetectFileEncoding(path)
+                        If encoding Is Nothing Then
                             ' If no encoding is detected, fall back to the system ANSI code page
                             ' so the read still runs.
-                            zw = System.Text.Encoding.Default
+                            encoding = System.Text.Encoding.Default
                         End If
-                        wjnr = My.Computer.FileSystem.ReadAllText(tjdz, zw) '注意编码格式
+                        content = My.Computer.FileSystem.ReadAllText(path, encoding) '注意编码格式
                         ' A non-empty result means the text contains one of the signatures in 特征码.
-                        If EncodingDetection.SystemHelpers.FindFirstMatchingKeyword(wjnr, 特征码).ToString <> "" Then
+                        If EncodingDetection.SystemHelpers.FindFirstMatchingKeyword(content, 特征码) <> "" Then
                             NotifyIcon1.BalloonTipIcon = ToolTipIcon.Error
                             NotifyIcon1.BalloonTipTitle = "ASP木马"
-                            NotifyIcon1.BalloonTipText = "检测到文件:" + tjdz
+                            NotifyIcon1.BalloonTipText = "检测到文件:" + path
                             NotifyIcon1.ShowBalloonTip(1000)
-                            btfc = "检测到ASP木马#drop"
-                            添加("(asp木马)", tjdz, btfc)
+                            hitMark = "检测到ASP木马#drop"
+                            添加("(asp木马)", path, hitMark)
                             Timer1.Enabled = True
                             _recentEvent = 1
                             If CheckBox改名保护.Checked = True Then
                                 ' The suffix joins the year, hour, minute, second and millisecond
                                 ' without padding. The month and day are not part of it.
-                                System.IO.File.Move(tjdz, tjdz & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护")
-                                ' Keep tjdz on the renamed path for the code that follows.
-                                tjdz = tjdz & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护"
+                                System.IO.File.Move(path, path & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护")
+                                ' Keep path on the renamed file for the code that follows.
+                                path = path & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护"
 
                             End If
                             ' A mail thread starts only while Timer木马特征 is off. It is switched on
@@ -97,30 +97,30 @@ Partial Public Class Form1
                 End Try
             End If
             ' Entries in 过虑列表no exclude any path that contains them. They are checked before 过虑列表.
-            Dim lb = 过虑列表.Split("|"c)
-            Dim lb_no = 过虑列表no.Split("|"c)
+            Dim includes = 过虑列表.Split("|"c)
+            Dim excludes = 过虑列表no.Split("|"c)
             If 过虑列表no.ToString <> "" Then
-                For i As Integer = 0 To lb_no.Length - 1
-                    Dim c = e.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
+                For i As Integer = 0 To excludes.Length - 1
+                    Dim c = e.FullPath.ToLower.Contains(excludes(i).ToLower) And excludes(i) <> ""
                     If c = True Then
-                        plfc = 1
+                        excluded = 1
                         Exit Sub
                     End If
                 Next
             End If
 
-            If plfc = 1 Then Exit Sub
+            If excluded = 1 Then Exit Sub
 
             ' With 过虑列表 empty, every new file is logged. Otherwise only paths containing one of
             ' its entries are logged.
-            If 过虑列表.ToString <> "" And plfc = 0 Then
-                For i As Integer = 0 To lb.Length - 1
-                    If lb(i).ToString <> "" Then
-                        If e.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
+            If 过虑列表.ToString <> "" And excluded = 0 Then
+                For i As Integer = 0 To includes.Length - 1
+                    If includes(i) <> "" Then
+                        If e.FullPath.ToLower.Contains(includes(i).ToLower) = True Then
                             ' Paths containing these two names, in any case, are never logged here.
                             If e.FullPath.ToLower.Contains("regedit.exe") = True Or e.FullPath.ToLower.Contains("d0.exe") = True Then
                             Else
-                                添加("(剑儿木马)", e.FullPath.ToString, btfc)
+                                添加("(剑儿木马)", e.FullPath, hitMark)
                                 Timer1.Enabled = True
                                 _recentEvent = 1
                                 Exit Sub
@@ -129,7 +129,7 @@ Partial Public Class Form1
                     End If
                 Next
             Else
-                添加("(新建文件)", e.FullPath.ToString, btfc)
+                添加("(新建文件)", e.FullPath, hitMark)
                 Timer1.Enabled = True
                 _recentEvent = 1
             End If
@@ -140,7 +140,7 @@ Partial Public Class Form1
     ''' Handler for changed files. It follows the same scan and filter rules as 新建文件, gated by _recentEvent.
     ''' </summary>
     Sub 修改文件(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
-        Dim tjbh As String = e.FullPath.ToString
+        Dim path As String = e.FullPath
         Try
             ' Every second Changed event resets _recentEvent to 0, and the scan below runs only while _recentEvent is
             ' 0. Any logged create, change or delete sets _recentEvent to 1, so the change events right
@@ -150,56 +150,56 @@ Partial Public Class Form1
                 _changeCount = 0
                 _recentEvent = 0
             End If
-            Dim plfc As Integer = 0
+            Dim excluded As Integer = 0
             If _recentEvent = 0 Then
 
-                Dim btfc As String
-                btfc = ""
-                If ListBox_信任文件.Items.Contains(tjbh) = False Then
+                Dim hitMark As String
+                hitMark = ""
+                If ListBox_信任文件.Items.Contains(path) = False Then
                     Try
-                        Dim kzm, wjnr As String
-                        kzm = ""
-                        wjnr = ""
-                        kzm = System.IO.Path.GetExtension(tjbh)
-                        Dim kk As String = ""
-                        Dim fck() As String
-                        fck = 木马监控后缀.Split("|")
-                        For itl As Integer = 0 To fck.Length - 1
-                            Dim c = kzm.ToLower.Contains(fck(itl).ToLower.ToString) And fck(itl).ToString <> "" And String.Join("|", ListBox过虑后缀.Items.Cast(Of Object)).ToLower.Contains(kzm.ToLower) = False
+                        Dim ext, content As String
+                        ext = ""
+                        content = ""
+                        ext = System.IO.Path.GetExtension(path)
+                        Dim matched As String = ""
+                        Dim suffixes() As String
+                        suffixes = 木马监控后缀.Split("|")
+                        For itl As Integer = 0 To suffixes.Length - 1
+                            Dim c = ext.ToLower.Contains(suffixes(itl).ToLower) And suffixes(itl) <> "" And String.Join("|", ListBox过虑后缀.Items.Cast(Of Object)).ToLower.Contains(ext.ToLower) = False
                             If c Then
-                                kk = "ok"
+                                matched = "ok"
                                 Exit For
                             End If
                         Next
-                        If kk = "ok" Then
-                            Dim cls As Integer = 0
+                        If matched = "ok" Then
+                            Dim waits As Integer = 0
                             ' Same wait as on creation, but with 2 s sleeps, so up to about 122
                             ' seconds before reading.
-                            Do While EncodingDetection.SystemHelpers.FileAccess_f(tjbh)
+                            Do While EncodingDetection.SystemHelpers.FileAccess_f(path)
                                 System.Threading.Thread.Sleep(2000)
-                                cls = cls + 1
-                                If cls > 60 Then
+                                waits = waits + 1
+                                If waits > 60 Then
                                     Exit Do
                                 End If
                             Loop
-                            Dim zw As System.Text.Encoding
-                            zw = EncodingDetection.SystemHelpers.DetectFileEncoding(tjbh)
-                            If zw Is Nothing Then
-                                zw = System.Text.Encoding.Default
+                            Dim encoding As System.Text.Encoding
+                            encoding = EncodingDetection.SystemHelpers.DetectFileEncoding(path)
+                            If encoding Is Nothing Then
+                                encoding = System.Text.Encoding.Default
                             End If
-                            wjnr = My.Computer.FileSystem.ReadAllText(tjbh, zw)
-                            If EncodingDetection.SystemHelpers.FindFirstMatchingKeyword(wjnr, 特征码).ToString <> "" Then
+                            content = My.Computer.FileSystem.ReadAllText(path, encoding)
+                            If EncodingDetection.SystemHelpers.FindFirstMatchingKeyword(content, 特征码) <> "" Then
                                 NotifyIcon1.BalloonTipIcon = ToolTipIcon.Error
                                 NotifyIcon1.BalloonTipTitle = "ASP木马"
-                                NotifyIcon1.BalloonTipText = "检测到文件:" + tjbh
+                                NotifyIcon1.BalloonTipText = "检测到文件:" + path
                                 NotifyIcon1.ShowBalloonTip(2000)
-                                btfc = "检测到ASP木马#drop"
-                                添加("(asp木马)", tjbh, btfc)
+                                hitMark = "检测到ASP木马#drop"
+                                添加("(asp木马)", path, hitMark)
                                 Timer1.Enabled = True
                                 _recentEvent = 1
                                 If CheckBox改名保护.Checked = True Then
-                                    System.IO.File.Move(tjbh, tjbh & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护")
-                                    tjbh = tjbh & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护"
+                                    System.IO.File.Move(path, path & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护")
+                                    path = path & "." & Now.Year & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & "." & ".改名保护"
 
                                 End If
                                 If CheckBox木马特征.Checked = True And 收件人.ToString <> "" And Timer木马特征.Enabled = False Then
@@ -213,24 +213,24 @@ Partial Public Class Form1
                     Catch ex As Exception
                     End Try
                 End If
-                Dim lb = 过虑列表.Split("|"c)
-                Dim lb_no = 过虑列表no.Split("|"c)
+                Dim includes = 过虑列表.Split("|"c)
+                Dim excludes = 过虑列表no.Split("|"c)
                 If 过虑列表no.ToString <> "" Then
-                    For i As Integer = 0 To lb_no.Length - 1
-                        Dim c = e.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
+                    For i As Integer = 0 To excludes.Length - 1
+                        Dim c = e.FullPath.ToLower.Contains(excludes(i).ToLower) And excludes(i) <> ""
                         If c = True Then
-                            plfc = 1
+                            excluded = 1
                             Exit Sub
                         End If
                     Next
                 End If
-                If plfc = 1 Then Exit Sub
+                If excluded = 1 Then Exit Sub
                 If 过虑列表.ToString <> "" Then
-                    For i As Integer = 0 To lb.Length - 1
+                    For i As Integer = 0 To includes.Length - 1
 
-                        If lb(i).ToString <> "" Then
-                            If e.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
-                                添加("(剑儿木马)", tjbh, btfc)
+                        If includes(i) <> "" Then
+                            If e.FullPath.ToLower.Contains(includes(i).ToLower) = True Then
+                                添加("(剑儿木马)", path, hitMark)
                                 Timer1.Enabled = True
                                 _recentEvent = 1
                                 Exit Sub
@@ -239,7 +239,7 @@ Partial Public Class Form1
 
                     Next
                 Else
-                    添加("(修改文件)", tjbh, btfc)
+                    添加("(修改文件)", path, hitMark)
                     Timer1.Enabled = True
                     _recentEvent = 1
                 End If
@@ -252,24 +252,24 @@ Partial Public Class Form1
     ''' </summary>
     Sub 删除文件(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
         Try
-            Dim lb = 过虑列表.Split("|"c)
-            Dim lb_no = 过虑列表no.Split("|"c)
-            Dim plfc As Integer = 0
+            Dim includes = 过虑列表.Split("|"c)
+            Dim excludes = 过虑列表no.Split("|"c)
+            Dim excluded As Integer = 0
             If 过虑列表no.ToString <> "" Then
-                For i As Integer = 0 To lb_no.Length - 1
-                    Dim c = e.FullPath.ToLower.Contains(lb_no(i).ToString.ToLower) And lb_no(i).ToString <> ""
+                For i As Integer = 0 To excludes.Length - 1
+                    Dim c = e.FullPath.ToLower.Contains(excludes(i).ToLower) And excludes(i) <> ""
                     If c = True Then
-                        plfc = 1
+                        excluded = 1
                         Exit Sub
                     End If
                 Next
             End If
-            If plfc = 1 Then Exit Sub
+            If excluded = 1 Then Exit Sub
             If 过虑列表.ToString <> "" Then
-                For i As Integer = 0 To lb.Length - 1
-                    If lb(i).ToString <> "" Then
-                        If e.FullPath.ToLower.Contains(lb(i).ToString.ToLower) = True Then
-                            添加("(删除文件)", e.FullPath.ToString, "")
+                For i As Integer = 0 To includes.Length - 1
+                    If includes(i) <> "" Then
+                        If e.FullPath.ToLower.Contains(includes(i).ToLower) = True Then
+                            添加("(删除文件)", e.FullPath, "")
                             Timer1.Enabled = True
                             _recentEvent = 1
                             Exit Sub
@@ -277,7 +277,7 @@ Partial Public Class Form1
                     End If
                 Next
             Else
-                添加("(删除文件)", e.FullPath.ToString, "")
+                添加("(删除文件)", e.FullPath, "")
                 Timer1.Enabled = True
                 _recentEvent = 1
             End If
@@ -287,14 +287,14 @@ Partial Public Class Form1
     End Sub
     Private Sub RemoveSelectedWatch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button删除选中.Click
         Try
-            Dim sddb, psh As String
-            sddb = ListBox监控目录.Text
+            Dim selected, folder As String
+            selected = ListBox监控目录.Text
             ' Stops every watcher in _watchers whose path equals the selected folder. Members
             ' are bound at run time.
             For i As Integer = 0 To _watcherCount - 1
-                Dim fd As Object = _watchers(i)
-                If fd.path = sddb Then
-                    fd.Dispose()
+                Dim watcher As Object = _watchers(i)
+                If watcher.path = selected Then
+                    watcher.Dispose()
                 End If
             Next
             ' With nothing selected, SelectedIndex is -1 and this throws. The Catch then leaves
@@ -304,8 +304,8 @@ Partial Public Class Form1
             ' Rebuilds the list with a trailing "|", e.g. "C:\a|D:\b|", the form the settings file
             ' holds.
             For i As Integer = 0 To (ListBox监控目录.Items.Count - 1)
-                psh = ListBox监控目录.Items(i).ToString
-                _watchedFolders = _watchedFolders + psh + "|"
+                folder = ListBox监控目录.Items(i).ToString
+                _watchedFolders = _watchedFolders + folder + "|"
             Next
 
             ' N is blanked and ML is rewritten with the remaining folders.
