@@ -219,17 +219,17 @@ Partial Public Class Form1
                     Dim ext As String = ""
                     Dim content As String = ""
                     ext = IO.Path.GetExtension(path)
-                    Dim Extension As String = ""
+                    Dim matched As String = ""
                     Dim suffixes As String() = 木马监控后缀.Split("|")
                     For i As Integer = 0 To suffixes.Length - 1
                         ' Suffixes match case-insensitively as substrings of the extension; empty
                         ' entries are skipped because they would match any extension.
                         If ext.ToLower.Contains(suffixes(i).ToString.ToLower) And Not suffixes(i).ToString = "" And Not String.Join("|", ListBox过虑后缀.Items.Cast(Of Object)).ToLower.Contains(ext.ToLower) Then
-                            Extension = DecodeString(10240)
+                            matched = DecodeString(10240)
                             Exit For
                         End If
                     Next
-                    If Extension = DecodeString(10246) Then
+                    If matched = DecodeString(10246) Then
                         Dim waits = 0
                         ' Waits up to about two minutes (2 s × 61 tries) for the file to be
                         ' released, then reads it anyway.
@@ -240,12 +240,12 @@ Partial Public Class Form1
                                 Exit While
                             End If
                         End While
-                        Dim encod As System.Text.Encoding = SystemHelpers.DetectFileEncoding(path)
+                        Dim encoding As System.Text.Encoding = SystemHelpers.DetectFileEncoding(path)
                         ' Falls back to the system default encoding when none is detected.
-                        If encod Is Nothing Then
-                            encod = System.Text.Encoding.Default
+                        If encoding Is Nothing Then
+                            encoding = System.Text.Encoding.Default
                         End If
-                        content = My.Computer.FileSystem.ReadAllText(path, encod)
+                        content = My.Computer.FileSystem.ReadAllText(path, encoding)
                         If Not SystemHelpers.FindFirstMatchingKeyword(content, 特征码).ToString = "" Then
                             NotifyIcon1.BalloonTipIcon = ToolTipIcon.Error
                             NotifyIcon1.BalloonTipTitle = DecodeString(10252)
